@@ -180,7 +180,7 @@ Partial Public Class FRMCGBILC
     Try
       ' The chart-of-accounts zoom is used only when the ledger field has focus. It takes the
       ' chart code from the company data, so dttDitta must already hold at least one row.
-      If DirectCast(edRBMastro, SOLNONEXTextBox).Focused Then
+      If DirectCast(edRBMastro, NTSTextBox).Focused Then
         'Metodo nuovo per lo zoom
         cleTag.strCodPdc = dttDitta.Rows(0).Item("tb_azcodpcon").ToString()
         SetFastZoom(edRBMastro.Text, cleTag)
@@ -190,10 +190,10 @@ Partial Public Class FRMCGBILC
         ' The field is written only when the zoom returned a different code. Focus goes back to
         ' the field so its Leave check runs when the user moves on.
         If NTSZOOM.strIn <> edRBMastro.Text Then edRBMastro.Text = NTSZOOM.strIn
-        DirectCast(edRBMastro, SOLNONEXTextBox).Focus()
+        DirectCast(edRBMastro, NTSTextBox).Focus()
 
       Else
-        SOLNONEXCallStandardZoom()
+        NTSCallStandardZoom()
       End If
 
     Catch ex As Exception
@@ -335,7 +335,7 @@ Partial Public Class FRMCGBILC
       If Not grPrel.Enabled Then Exit Sub
 
       'Toglie la riga
-      If Not grvPrel.SOLNONEXDeleteRigaCorrente(dcPrel, False, Nothing) Then Exit Sub
+      If Not grvPrel.NTSDeleteRigaCorrente(dcPrel, False, Nothing) Then Exit Sub
 
       'Aggiorna le proposte della ditta corrente
       oCleBilc.SalvaGriglia(True)

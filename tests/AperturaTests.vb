@@ -1,0 +1,44 @@
+Public Class AperturaTests
+    <Fact>
+    Public Sub FRMCGBILC_LeggeLaDittaERipristinaLeImpostazioni()
+        Dim oMenu As CLE__MENU = NuovoMenu()
+        oMenu.SaveSettingBus("BSCGBILC", "RECENT", ".", "Stampa", "1")
+        oMenu.SaveSettingBus("BSCGBILC", "RECENT", ".", "ChildNoModal", "-1")
+        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, "DEMO")
+        Try
+            Assert.Equal("PDC1", frm.dttDitta.Rows(0)("tb_azcodpcon").ToString())
+            Assert.Contains("DEMO", frm.Text)
+            Assert.True(frm.ckStBilancio.Checked)
+            Assert.True(frm.tlbNoModal.Checked)
+            Assert.True(frm.lIITSaldic12 > frm.lIITSaldic)
+            Assert.Equal(3, frm.tsBilc.TabPages.Count)
+        Finally
+            frm.tlbNoModal.Checked = False
+            frm.Close()
+        End Try
+        Assert.Equal("0", oMenu.GetSettingBus("BSCGBILC", "RECENT", ".", "ChildNoModal", "", " ", "0"))
+    End Sub
+
+    <Fact>
+    Public Sub FRMCGBILC_F_LeggeLaDittaERipristinaLeImpostazioni()
+        Dim oMenu As CLE__MENU = NuovoMenu()
+        oMenu.SaveSettingBus("BSCGBILC", "RECENT", ".", "StampaDettCF", "1")
+        Dim frm As FRMCGBILC_F = Apri(Of FRMCGBILC_F)(oMenu, "DEMO2")
+        Try
+            Assert.Equal("PDC1", frm.dttDitta.Rows(0)("tb_azcodpcon").ToString())
+            Assert.Contains("DEMO2", frm.Text)
+            Assert.True(frm.ckStCliFor.Checked)
+            Assert.True(frm.cbStCliFor.Enabled)
+        Finally
+            frm.Close()
+            oMenu.SaveSettingBus("BSCGBILC", "RECENT", ".", "StampaDettCF", "0")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DittaInesistente_ChiudeLaMaschera()
+        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(NuovoMenu(), "NESSUNA")
+        Application.DoEvents()
+        Assert.False(frm.Visible)
+    End Sub
+End Class
