@@ -47,6 +47,15 @@ Public Class FRM__CHIL
         RaiseEvent ActivatedFirst(Me, EventArgs.Empty)
     End Sub
 
+    ''' <summary>F1: the help of the active control, the description given to it with NTSSetParam.</summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        If keyData <> Keys.F1 Then Return MyBase.ProcessCmdKey(msg, keyData)
+        Dim ctrl As Control = ActiveControl
+        Dim pi As PropertyInfo = If(ctrl Is Nothing, Nothing, ctrl.GetType().GetProperty("NTSDescription"))
+        oApp.MsgBoxInfo(Text & vbCrLf & If(pi Is Nothing, "", CLN__STD.NTSCStr(pi.GetValue(ctrl, Nothing))))
+        Return True
+    End Function
+
     Public Overridable Sub GestisciEventiEntity(ByVal sender As Object, ByRef e As NTSEventArgs)
     End Sub
 
@@ -115,7 +124,22 @@ Public Class FRM__CHIL
         NTSZOOM.strIn = strCodice
     End Sub
 
+    ''' <summary>
+    ''' Opens the lookup that the focused field names (a grid column set with NTSSetParamZoom) and
+    ''' writes the chosen code into it; a field with none does nothing.
+    ''' </summary>
     Public Sub NTSCallStandardZoom()
+        Dim ctrl As Control = ActiveControl
+        While ctrl IsNot Nothing AndAlso Not TypeOf ctrl Is NTSGrid
+            ctrl = ctrl.Parent
+        End While
+        If ctrl Is Nothing OrElse CType(ctrl, NTSGrid).MainView Is Nothing Then Return
+        Dim grv As NTSGridView = CType(ctrl, NTSGrid).MainView
+        If grv.FocusedColumn Is Nothing OrElse grv.FocusedColumn.NTSZoom = "" OrElse grv.FocusedRowHandle < 0 Then Return
+        Dim drv As DataRowView = CType(CType(ctrl, NTSGrid).Griglia.CurrentRow.DataBoundItem, DataRowView)
+        NTSZOOM.strIn = CLN__STD.NTSCStr(drv(grv.FocusedColumn.FieldName))
+        NTSZOOM.ZoomStrIn(grv.FocusedColumn.NTSZoom, DittaCorrente, New CLE__PATB)
+        drv(grv.FocusedColumn.FieldName) = NTSZOOM.strIn
     End Sub
 
     Public Function NTSNewFormModal(ByVal strForm As String) As Object

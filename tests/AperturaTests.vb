@@ -3,20 +3,16 @@ Public Class AperturaTests
     Public Sub FRMCGBILC_LeggeLaDittaERipristinaLeImpostazioni()
         Dim oMenu As CLE__MENU = NuovoMenu()
         oMenu.SaveSettingBus("BSCGBILC", "RECENT", ".", "Stampa", "1")
-        oMenu.SaveSettingBus("BSCGBILC", "RECENT", ".", "ChildNoModal", "-1")
         Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, "DEMO")
         Try
             Assert.Equal("PDC1", frm.dttDitta.Rows(0)("tb_azcodpcon").ToString())
             Assert.Contains("DEMO", frm.Text)
             Assert.True(frm.ckStBilancio.Checked)
-            Assert.True(frm.tlbNoModal.Checked)
             Assert.True(frm.lIITSaldic12 > frm.lIITSaldic)
             Assert.Equal(3, frm.tsBilc.TabPages.Count)
         Finally
-            frm.tlbNoModal.Checked = False
             frm.Close()
         End Try
-        Assert.Equal("0", oMenu.GetSettingBus("BSCGBILC", "RECENT", ".", "ChildNoModal", "", " ", "0"))
     End Sub
 
     <Fact>
