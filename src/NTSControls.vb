@@ -410,6 +410,11 @@ Public Class NTSButton
 
     Public Property ImageText As String = ""
     Public Property NTSContextMenu As Object
+
+    ' Mono leaves out the caption of a button lower than its font plus the borders
+    Protected Overrides Sub SetBoundsCore(ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal specified As BoundsSpecified)
+        MyBase.SetBoundsCore(x, y, width, Math.Max(height, Font.Height + 10), specified)
+    End Sub
 End Class
 
 ''' <summary>Tab control whose pages with PageEnabled False cannot be selected.</summary>

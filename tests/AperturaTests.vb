@@ -12,6 +12,7 @@ Public Class AperturaTests
             Assert.Equal(3, frm.tsBilc.TabPages.Count)
         Finally
             frm.Close()
+            oMenu.SaveSettingBus("BSCGBILC", "RECENT", ".", "Stampa", "0")
         End Try
     End Sub
 
