@@ -158,8 +158,8 @@ Public Class CLE__MENU
     End Function
 
     ''' <summary>The print preview of a grid: its rows go to the print engine as one job.</summary>
-    Public Sub GridPrintPreview(ByVal strTitle As String, ByVal strRighe As String)
-        Dim job As New PrintEngine.PrintJob(App.Ditta, "GRIGLIA", strTitle, 0, App.PrintDir)
+    Public Sub GridPrintPreview(ByVal strTitle As String, ByVal strRighe As String, Optional ByVal strDitta As String = "")
+        Dim job As New PrintEngine.PrintJob(If(strDitta <> "", strDitta, App.Ditta), "GRIGLIA", strTitle, 0, App.PrintDir)
         job.SetFormula("RIGHE", vbCrLf & strRighe)
         job.Start()
     End Sub

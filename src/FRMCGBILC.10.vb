@@ -181,8 +181,8 @@ Partial Public Class FRMCGBILC
                 Exit Sub
             End If
             ' Monthly: one run per month of the period (at most 12), each from the period start to
-            ' that month's end, the first one in place of the whole period.
-            If ckMensilizzato.Checked Then
+            ' that month's end, the first one in place of the whole period. The file keeps the whole period.
+            If ckMensilizzato.Checked And Not bSufile Then
                 nMesi = Math.Min(12, CInt(DateDiff(DateInterval.Month, NTSCDate(strDatIni), NTSCDate(strDatFin))) + 1)
                 For nMese As Integer = 0 To nMesi - 1
                     Dim strIni As String = strDatIni

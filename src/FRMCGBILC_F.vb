@@ -1244,8 +1244,8 @@ Partial Class FRMCGBILC_F
                                             & vbCrLf
                 Next
                 ' Slashes in the dates become underscores because '/' is not allowed in a file
-                ' name. Empty date fields give "_dal__al_".
-                strFilename = oApp.AscDir & "\bscgbilc_" & DittaCorrente & "_dal_" & strDatIni.Replace("/", "_") & "_al_" & strDatFin.Replace("/", "_") & ".txt"
+                ' name (Elabora has filled empty dates with the exercise's).
+                strFilename = System.IO.Path.Combine(oApp.AscDir, "bscgbilc_" & DittaCorrente & "_dal_" & strDatIni.Replace("/", "_") & "_al_" & strDatFin.Replace("/", "_") & ".txt")
                 ' False means an existing file with the same name is overwritten, not appended to.
                 ' StreamWriter writes UTF-8 by default.
                 stWriter = New System.IO.StreamWriter(strFilename, False)

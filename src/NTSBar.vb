@@ -38,6 +38,9 @@ Public Class NTSBarManager
         Dim ctlDock As Control = If(DockControls.Count > 0, DockControls(0), frmOwner)
         Dim nAltezza As Integer = 0
 
+        ' The designer gives the dock control no size: a bar laid out at width 0 would leave items out of place (Mono).
+        If DockControls.Count > 0 AndAlso frmOwner IsNot Nothing Then DockControls(0).Width = frmOwner.ClientSize.Width
+
         For Each oItem As BarItem In Items
             If TypeOf oItem Is NTSBarButtonItem Then CType(oItem, NTSBarButtonItem).aVoci.Clear()
         Next

@@ -220,7 +220,8 @@ Public Class NTSGridView
             If i = 0 Then sb.AppendLine(New String("-"c, aLargh.Sum() + 2 * Math.Max(0, aCol.Count - 1)))
         Next
 
-        oMenu.GridPrintPreview(If(strTitle <> "", strTitle, strTitolo), sb.ToString())
+        Dim frm As FRM__CHIL = If(oGrid Is Nothing, Nothing, TryCast(oGrid.FindForm(), FRM__CHIL))
+        oMenu.GridPrintPreview(If(strTitle <> "", strTitle, strTitolo), sb.ToString(), If(frm Is Nothing, "", frm.DittaCorrente))
     End Sub
 
     Public Sub BeginInit() Implements ISupportInitialize.BeginInit
