@@ -29,7 +29,9 @@ Public Class StampaTests
         Application.DoEvents()
         Dim d As New Dictionary(Of String, String)
         For Each f As String In Directory.GetFiles(oMenu.App.PrintDir)
-            If Not lPrima.Contains(f) Then d(Path.GetFileNameWithoutExtension(f).Substring(0, Path.GetFileNameWithoutExtension(f).LastIndexOf("_"c))) = File.ReadAllText(f)
+            If lPrima.Contains(f) Then Continue For
+            d(Path.GetFileNameWithoutExtension(f).Substring(0, Path.GetFileNameWithoutExtension(f).LastIndexOf("_"c))) = File.ReadAllText(f)
+            File.Delete(f)
         Next
         Return d
     End Function

@@ -84,6 +84,7 @@ Public Class ToolbarTests
             oMenu.ReportPEVai(CInt(CType(aRep, Array).GetValue(0, 1)))
             Dim strFile As String = IO.Directory.GetFiles(oMenu.App.PrintDir, "PROVA_DEMO_*.txt").OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last()
             Assert.Contains("Stampante: Stampante di prova", IO.File.ReadAllText(strFile))
+            IO.File.Delete(strFile)
         Finally
             PrintEngine.PrintJob.PrinterName = strVecchia
             frm.Close()
