@@ -23,7 +23,9 @@ Public Class CLECGBILC
     Private dsPrel As DataSet
     Private strDittaCorr As String = ""
     Private strPconCorr As String = ""
+    Private strDittaPrel As String = ""
     Private bLogAperto As Boolean
+    Private strUltErr As String = ""
 
     ' options of the running Elabora, read by Mov
     Private arDitte() As String
@@ -80,6 +82,7 @@ Public Class CLECGBILC
     ' writes a message to the log and gives False
     Private Function Errore(ByVal s As String) As Boolean
         _LogError = True
+        strUltErr = s
         Scrivi(s)
         Return False
     End Function
@@ -164,7 +167,8 @@ Public Class CLECGBILC
 #Region "Company, accounts, preliminary operations"
 
     Public Sub LeggiDatiDitta(ByVal strDitta As String, ByVal dtt As DataTable)
-        Db(Function()
+        ' the grid is loaded at Load, before the company is read: its rows are read again for the company read here
+        If Db(Function()
                dtt.Clear()
                Using da As New NpgsqlDataAdapter(Cmd("SELECT * FROM tabazi WHERE codditt = @d", {"@d", strDitta}))
                    da.Fill(dtt)
@@ -174,7 +178,7 @@ Public Class CLECGBILC
                strPconCorr = NTSCStr(dtt.Rows(0)("tb_azcodpcon"))
                _strStrutturaCodiciConto = NTSCStr(dtt.Rows(0)("tb_azstrcon"))
                Return True
-           End Function)
+           End Function) AndAlso dsPrel IsNot Nothing AndAlso strDitta <> strDittaPrel Then CaricaPrel()
     End Sub
 
     Public Function TestControp(ByVal nConto As Integer, ByRef strDescr As String) As Boolean
@@ -202,26 +206,33 @@ Public Class CLECGBILC
                 dt.Columns.Add(New DataColumn(c, t) With {.DefaultValue = If(t Is GetType(String), CObj(""), If(t Is GetType(Decimal), CObj(0D), CObj(0)))})
             Next
             ds.Tables.Add(dt)
-            Db(Function()
-                   Using da As New NpgsqlDataAdapter(Cmd("SELECT p.pr_contodare AS pn_contodare, coalesce(a.an_descr1, '') AS xx_contodare, p.pr_contoavere AS pn_contoavere, " &
-                       "coalesce(b.an_descr1, '') AS xx_contoavere, p.pr_importo AS pn_importo, p.pr_note AS pn_note FROM prelim p " &
-                       "LEFT JOIN anagra a ON a.codditt = p.codditt AND a.an_conto = p.pr_contodare " &
-                       "LEFT JOIN anagra b ON b.codditt = p.codditt AND b.an_conto = p.pr_contoavere WHERE p.codditt = @d ORDER BY p.pr_riga", {"@d", DittaCorr()}))
-                       da.Fill(dt)
-                   End Using
-                   dt.AcceptChanges()
-                   Return True
-               End Function)
+            CaricaPrel()
         Catch ex As Exception
             Errore(ex.Message)
         End Try
+    End Sub
+
+    Private Sub CaricaPrel()
+        Dim dt As DataTable = dsPrel.Tables("PRINOT")
+        strDittaPrel = DittaCorr()
+        Db(Function()
+               dt.Clear()
+               Using da As New NpgsqlDataAdapter(Cmd("SELECT p.pr_contodare AS pn_contodare, coalesce(a.an_descr1, '') AS xx_contodare, p.pr_contoavere AS pn_contoavere, " &
+                   "coalesce(b.an_descr1, '') AS xx_contoavere, p.pr_importo AS pn_importo, p.pr_note AS pn_note FROM prelim p " &
+                   "LEFT JOIN anagra a ON a.codditt = p.codditt AND a.an_conto = p.pr_contodare " &
+                   "LEFT JOIN anagra b ON b.codditt = p.codditt AND b.an_conto = p.pr_contoavere WHERE p.codditt = @d ORDER BY p.pr_riga", {"@d", DittaCorr()}))
+                   da.Fill(dt)
+               End Using
+               dt.AcceptChanges()
+               Return True
+           End Function)
     End Sub
 
     ' checks the grid rows (accounts exist, amount not zero), fills the descriptions, saves them for the current company
     Public Function SalvaGriglia(ByVal bDelete As Boolean) As Boolean
         If dsPrel Is Nothing OrElse Not dsPrel.Tables.Contains("PRINOT") Then Return True
         Dim d As String = DittaCorr()
-        Return Db(Function()
+        If Db(Function()
                       Dim righe As New List(Of DataRow)
                       For Each r As DataRow In dsPrel.Tables("PRINOT").Rows
                           If r.RowState = DataRowState.Deleted Then Continue For
@@ -242,7 +253,10 @@ Public Class CLECGBILC
                           tr.Commit()
                       End Using
                       Return True
-                  End Function)
+                  End Function) Then Return True
+        ' the operator is told why the row is refused
+        Evento("MSGERR", strUltErr)
+        Return False
     End Function
 
     ' monthly cost/revenue totals of the current company
@@ -519,7 +533,7 @@ Public Class CLECGBILC
         Next
     End Sub
 
-    ' balances to whole units; each section's difference goes to its offset account
+    ' balances to whole units; each section's offset account takes the whole units that bring the section back to its rounded total
     Private Sub Arrotonda(ByVal acc As Dictionary(Of Integer, Riga), ByVal contr() As Integer)
         Dim diff(4) As Decimal
         For Each r As Riga In acc.Values
@@ -529,6 +543,7 @@ Public Class CLECGBILC
         Next
         For s As Integer = 1 To 4
             Dim r As Riga = Nothing
+            diff(s) = Math.Round(diff(s), 0, MidpointRounding.AwayFromZero)
             If diff(s) = 0 Then Continue For
             If acc.TryGetValue(contr(s), r) Then
                 r.Saldo += diff(s)

@@ -291,7 +291,7 @@ Partial Public Class FRMCGBILC
                                 ckRatei.Checked And bPrima, ckRateiDatIni.Checked And bPrima, ckAmmortamenti.Checked And bPrima, optFiscali.Checked,
                                 cbTipoAmm.SelectedValue.ToString, edAmmPercAbb.Text,
                                 ckAmmAncheVenduti.Checked, ckAmmPlusMinus.Checked, ckAmmConsProvv.Checked, ckAmmValRes.Checked,
-                                ckStanziamenti.Checked And bPrima, ckRiapriRB.Checked And bPrima, optRBCliente.Checked, NTSCInt(edRBMastro.Text),
+                                ckStanziamenti.Checked And bPrima, ckRiapriRB.Checked, optRBCliente.Checked, NTSCInt(edRBMastro.Text),
                                 ckVisProgram.Checked, ckArrotonda.Checked,
                                 NTSCInt(edContrSp.Text), NTSCInt(edContrCe.Text), NTSCInt(edContrCo.Text), NTSCInt(edContrCr.Text),
                                 ckConsPeriodoPrec.Checked, ckSaldiZero.Checked, ckSaldiZeroAnno.Checked, ckConsPdc.Checked,

@@ -24,6 +24,7 @@ Public Class FRM__CHIL
 
     Public Event ActivatedFirst(ByVal sender As Object, ByVal e As EventArgs)
     Private bActivatedFirst As Boolean = False
+    Private Shared frmUltimaAttiva As FRM__CHIL
     Private ReadOnly dicDefault As New Dictionary(Of Control, String)
 
     Public Sub New()
@@ -33,6 +34,7 @@ Public Class FRM__CHIL
 #Region " Eventi "
     Protected Overrides Sub OnActivated(ByVal e As EventArgs)
         MyBase.OnActivated(e)
+        frmUltimaAttiva = Me
         RaiseActivatedFirst()
     End Sub
 
@@ -56,12 +58,14 @@ Public Class FRM__CHIL
         Return True
     End Function
 
+    ''' <summary>Shows the entity's messages for the operator (event MSGERR).</summary>
     Public Overridable Sub GestisciEventiEntity(ByVal sender As Object, ByRef e As NTSEventArgs)
+        If e.TipoEvento = "MSGERR" Then oApp.MsgBoxErr(e.Message)
     End Sub
 
-    ''' <summary>True when the entity's event comes from a call of this form, the active one.</summary>
+    ''' <summary>True when the entity's event comes from a call of this form, the screen last activated.</summary>
     Public Function IsMyThrowRemoteEvent() As Boolean
-        Return Form.ActiveForm Is Nothing OrElse Form.ActiveForm Is Me OrElse Not Form.ActiveForm.Visible
+        Return frmUltimaAttiva Is Nothing OrElse frmUltimaAttiva Is Me OrElse Not frmUltimaAttiva.Visible
     End Function
 #End Region
 

@@ -145,7 +145,7 @@ Public Class NTSGridView
         Set(ByVal value As Integer)
             Dim dgv As DataGridView = oGrid.Griglia
             Dim nCol As Integer = If(dgv.CurrentCell Is Nothing, -1, dgv.CurrentCell.ColumnIndex)
-            If nCol < 0 OrElse Not dgv.Columns(nCol).Visible Then nCol = dgv.Columns.GetFirstColumn(DataGridViewElementStates.Visible).Index
+            If nCol < 0 OrElse Not dgv.Columns(nCol).Visible Then nCol = dgv.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Visible).Index
             dgv.CurrentCell = dgv(nCol, value)
         End Set
     End Property
@@ -285,14 +285,14 @@ Public Class NTSGridView
     ' the data, then NTSBeforeRowUpdate; when refused the user is taken back to the row, still
     ' to be saved. A new row left untouched is removed.
     Private Sub Griglia_RowLeave(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        LasciaRiga(e.RowIndex)
+        LasciaRiga(e.RowIndex, False)
     End Sub
 
     Private Sub Griglia_Leave(ByVal sender As Object, ByVal e As EventArgs)
-        If oGrid.Griglia.CurrentCell IsNot Nothing Then LasciaRiga(oGrid.Griglia.CurrentCell.RowIndex)
+        If oGrid.Griglia.CurrentCell IsNot Nothing Then LasciaRiga(oGrid.Griglia.CurrentCell.RowIndex, True)
     End Sub
 
-    Private Sub LasciaRiga(ByVal nRiga As Integer)
+    Private Sub LasciaRiga(ByVal nRiga As Integer, ByVal bUscita As Boolean)
         Dim lst As IList = Lista()
         If lst Is Nothing OrElse nRiga < 0 OrElse nRiga >= lst.Count Then Return
         Dim bNuova As Boolean = RigaNuova(nRiga)
@@ -300,10 +300,12 @@ Public Class NTSGridView
             bRigaModificata = False
             If bNuova Then oRigaNuova = Nothing
             oRigaPendente = lst(nRiga)
-            Differisci(AddressOf ControllaRiga)
+            If Not bUscita Then Differisci(Sub() ControllaRiga(False))
         ElseIf bNuova Then
             Differisci(AddressOf TogliRigaNuova)
         End If
+        ' leaving the grid: the row is checked at once, so a command that took the focus (Stampa) finds it saved
+        If bUscita Then ControllaRiga(True)
     End Sub
 
     ''' <summary>True when the row is the one NTSAllowInsert added and not yet left.</summary>
@@ -317,10 +319,15 @@ Public Class NTSGridView
         If oGrid.Griglia.IsHandleCreated Then oGrid.Griglia.BeginInvoke(d) Else d()
     End Sub
 
-    Private Sub ControllaRiga()
+    Private Sub ControllaRiga(ByVal bUscita As Boolean)
         Dim oRiga As Object = oRigaPendente
         oRigaPendente = Nothing
         If oRiga Is Nothing Then Return
+        ' Mono raises RowLeave on every cell change: a row the user is still on is checked when left
+        If Not bUscita AndAlso oGrid.Griglia.ContainsFocus AndAlso FocusedRowHandle = Lista().IndexOf(oRiga) Then
+            bRigaModificata = True
+            Return
+        End If
         If TypeOf oRiga Is IEditableObject Then CType(oRiga, IEditableObject).EndEdit()
         Dim ea As New RowAllowEventArgs
         RaiseEvent NTSBeforeRowUpdate(Me, ea)
