@@ -104,8 +104,6 @@ End Class
 Public Class NTSCheckBox
     Inherits CheckEdit
 
-    Private strDescription As String = ""
-
     Public Property NTSCheckValue As String = "S"
     Public Property NTSUnCheckValue As String = "N"
 
@@ -118,19 +116,12 @@ Public Class NTSCheckBox
         End Set
     End Property
 
-    ''' <summary>The description given by NTSSetParam, shown as tooltip.</summary>
-    Public Property NTSDescription As String
-        Get
-            Return strDescription
-        End Get
-        Set(ByVal value As String)
-            strDescription = If(value, "")
-            NTSImpostaTooltip(Me, strDescription)
-        End Set
-    End Property
+    ' The description given by NTSSetParam (the field's help), shown as tooltip.
+    Public Property NTSDescription As String = ""
 
     Public Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strText As String, ByVal strCheckValue As String, ByVal strUnCheckValue As String)
         NTSDescription = strText
+        NTSImpostaTooltip(Me, strText)
         NTSCheckValue = strCheckValue
         NTSUnCheckValue = strUnCheckValue
     End Sub
@@ -142,8 +133,6 @@ End Class
 ''' </summary>
 Public Class NTSRadioButton
     Inherits CheckEdit
-
-    Private strDescription As String = ""
 
     Public Property NTSCheckValue As String = "S"
 
@@ -160,18 +149,12 @@ Public Class NTSRadioButton
         End Set
     End Property
 
-    Public Property NTSDescription As String
-        Get
-            Return strDescription
-        End Get
-        Set(ByVal value As String)
-            strDescription = If(value, "")
-            NTSImpostaTooltip(Me, strDescription)
-        End Set
-    End Property
+    ' The description given by NTSSetParam (the field's help), shown as tooltip.
+    Public Property NTSDescription As String = ""
 
     Public Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strText As String, ByVal strCheckValue As String)
         NTSDescription = strText
+        NTSImpostaTooltip(Me, strText)
         NTSCheckValue = strCheckValue
     End Sub
 
@@ -203,8 +186,6 @@ End Class
 Public Class NTSTextBox
     Inherits TextBox
 
-    Private strDescription As String = ""
-
     Public ReadOnly Property Properties As New RepositoryItemTextEdit
     Public Property NTSDbField As String = ""
     Public Property NTSForzaVisZoom As Boolean
@@ -214,16 +195,8 @@ Public Class NTSTextBox
         AddHandler Properties.Changed, AddressOf ApplicaProperties
     End Sub
 
-    ''' <summary>The description given by NTSSetParam, shown as tooltip.</summary>
-    Public Property NTSDescription As String
-        Get
-            Return strDescription
-        End Get
-        Set(ByVal value As String)
-            strDescription = If(value, "")
-            NTSImpostaTooltip(Me, strDescription)
-        End Set
-    End Property
+    ' The description given by NTSSetParam (the field's help), shown as tooltip.
+    Public Property NTSDescription As String = ""
 
     Private Sub ApplicaProperties(ByVal sender As Object, ByVal e As EventArgs)
         NTSApplicaAppearance(Me, Properties.Appearance)
@@ -249,6 +222,7 @@ Public Class NTSTextBoxNum
 
     Public Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strText As String, ByVal strFormat As String, ByVal nLen As Integer, ByVal dMin As Decimal, ByVal dMax As Decimal)
         NTSDescription = strText
+        NTSImpostaTooltip(Me, strText)
         NTSFormat = strFormat
     End Sub
 
@@ -275,6 +249,7 @@ Public Class NTSTextBoxData
 
     Public Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strText As String, ByVal b As Boolean)
         NTSDescription = strText
+        NTSImpostaTooltip(Me, strText)
     End Sub
 
     Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
@@ -293,11 +268,6 @@ End Class
 
 Public Class NTSTextBoxStr
     Inherits NTSTextBox
-
-    Public Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strText As String, ByVal nLen As Integer)
-        NTSDescription = strText
-        If nLen > 0 Then MaxLength = nLen
-    End Sub
 End Class
 
 ''' <summary>
@@ -309,8 +279,6 @@ Public Class NTSComboBox
     Inherits ComboBox
 
     Private bCollega As Boolean
-    Private strDescription As String = ""
-
     Public Shadows Event SelectedIndexChanged As EventHandler
 
     Public ReadOnly Property Properties As New RepositoryItemComboBox
@@ -321,18 +289,12 @@ Public Class NTSComboBox
         AddHandler Properties.Changed, AddressOf ApplicaProperties
     End Sub
 
-    Public Property NTSDescription As String
-        Get
-            Return strDescription
-        End Get
-        Set(ByVal value As String)
-            strDescription = If(value, "")
-            NTSImpostaTooltip(Me, strDescription)
-        End Set
-    End Property
+    ' The description given by NTSSetParam (the field's help), shown as tooltip.
+    Public Property NTSDescription As String = ""
 
     Public Sub NTSSetParam(ByVal strText As String)
         NTSDescription = strText
+        NTSImpostaTooltip(Me, strText)
     End Sub
 
     Public Shadows Property DataSource As Object
