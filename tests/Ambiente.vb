@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Globalization
 Imports System.Threading
 
@@ -43,3 +44,35 @@ Public Module Ambiente
         Return CType(oMenu.App, TestApp).Messaggi
     End Function
 End Module
+
+''' <summary>
+''' Tests that start with no remembered options of the program and leave the options, the print and
+''' export files and the open windows as they found them.
+''' </summary>
+Public MustInherit Class ProvaRipristinata
+    Implements IDisposable
+    Protected ReadOnly oMenu As CLE__MENU = NuovoMenu()
+    Private ReadOnly dttSettings As DataTable = oMenu.Query("SELECT * FROM settbus WHERE sb_prog = 'BSCGBILC'")
+    Protected ReadOnly aFile As String() = FileCartelle()
+
+    Protected Sub New()
+        oMenu.Execute("DELETE FROM settbus WHERE sb_prog = 'BSCGBILC'")
+    End Sub
+
+    Protected Function FileCartelle() As String()
+        Return Directory.GetFiles(oMenu.App.AscDir).Concat(Directory.GetFiles(oMenu.App.PrintDir)).ToArray()
+    End Function
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+        oMenu.Execute("DELETE FROM settbus WHERE sb_prog = 'BSCGBILC'")
+        For Each r As DataRow In dttSettings.Rows
+            oMenu.SaveSettingBus(r(0), r(1), r(2), r(3), r(4))
+        Next
+        For Each f As String In FileCartelle().Except(aFile)
+            File.Delete(f)
+        Next
+    End Sub
+End Class

@@ -2,26 +2,7 @@ Imports System.IO
 
 ''' <summary>Stampa griglia, griglia unica, mensilizzato and Esporta su file on the demo company (2026, all entries, closing left out).</summary>
 Public Class GrigliaTests
-    Implements IDisposable
-
-    Private ReadOnly oMenu As CLE__MENU = NuovoMenu()
-    Private ReadOnly dttSettings As DataTable = oMenu.Query("SELECT * FROM settbus WHERE sb_prog = 'BSCGBILC'")
-    Private ReadOnly aFile As String() = FileCartelle()
-
-    Private Function FileCartelle() As String()
-        Return Directory.GetFiles(oMenu.App.AscDir).Concat(Directory.GetFiles(oMenu.App.PrintDir)).ToArray()
-    End Function
-
-    ' The runs store the form's options (MemorizzaRecent, FormClosing): they go back as they were, and new files are removed.
-    Public Sub Dispose() Implements IDisposable.Dispose
-        oMenu.Execute("DELETE FROM settbus WHERE sb_prog = 'BSCGBILC'")
-        For Each r As DataRow In dttSettings.Rows
-            oMenu.Execute("INSERT INTO settbus VALUES (@p, @s, @u, @k, @v)", "@p", r(0), "@s", r(1), "@u", r(2), "@k", r(3), "@v", r(4))
-        Next
-        For Each f As String In FileCartelle().Except(aFile)
-            File.Delete(f)
-        Next
-    End Sub
+    Inherits ProvaRipristinata
 
     Private Function Maschera(ByVal bNoModal As Boolean) As FRMCGBILC
         Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, "DEMO")

@@ -51,36 +51,23 @@ End Module
 
 ''' <summary>The balance options of tabs 1 and 3 of FRMCGBILC on the demo journal (DEMO, closing entries left out).</summary>
 Public Class OpzioniTests
-    Implements IDisposable
+    Inherits ProvaRipristinata
 
-    Private ReadOnly oMenu As CLE__MENU = NuovoMenu()
-    Private ReadOnly dttSettings As DataTable = oMenu.Query("SELECT * FROM settbus WHERE sb_prog = 'BSCGBILC'")
-    Private ReadOnly aFile As String() = Directory.GetFiles(oMenu.App.PrintDir)
     Private ReadOnly dttPrincomp As DataTable = TogliRigheDemo(oMenu, "princomp")
     Private ReadOnly frm As FRMCGBILC
 
     ' the balance print alone, on the normal entries without the closing ones
     Public Sub New()
-        oMenu.Execute("DELETE FROM settbus WHERE sb_prog = 'BSCGBILC'")
         frm = Apri(Of FRMCGBILC)(oMenu, "DEMO")
         frm.ckStBilancio.Checked = True
         frm.ckNoChius.Checked = True
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Close()
-        Next
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         oMenu.Execute("DELETE FROM prinot WHERE codditt = 'DEMO' AND pn_numreg >= 900")
         oMenu.Execute("DELETE FROM membild WHERE mb_codbil = 77; DELETE FROM membil WHERE mb_codbil = 77")
         RimettiRigheDemo(oMenu, "princomp", dttPrincomp)
-        oMenu.Execute("DELETE FROM settbus WHERE sb_prog = 'BSCGBILC'")
-        For Each r As DataRow In dttSettings.Rows
-            oMenu.SaveSettingBus(r(0), r(1), r(2), r(3), r(4))
-        Next
-        For Each f As String In Directory.GetFiles(oMenu.App.PrintDir).Except(aFile)
-            File.Delete(f)
-        Next
     End Sub
 
     Private Function Stampa() As String

@@ -2,28 +2,16 @@ Imports System.IO
 
 ''' <summary>Tab Ripartizioni of FRMCGBILC on DEMO: the grid of preliminary operations, the programs a run calls, the preliminary movements print.</summary>
 Public Class PreliminariTests
-    Implements IDisposable
+    Inherits ProvaRipristinata
 
-    Private ReadOnly oMenu As CLE__MENU = NuovoMenu()
-    Private ReadOnly dttSettings As DataTable = oMenu.Query("SELECT * FROM settbus WHERE sb_prog = 'BSCGBILC'")
-    Private ReadOnly aFile As String() = Directory.GetFiles(oMenu.App.PrintDir)
     Private ReadOnly dttPrelim As DataTable = TogliRigheDemo(oMenu, "prelim")
     Private frm As FRMCGBILC
 
     ' the saved rows, the entries the runs generated, the options stored and the print files go back as they were
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Close()
-        Next
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         RimettiRigheDemo(oMenu, "prelim", dttPrelim)
         oMenu.Execute("DELETE FROM prinot WHERE codditt = 'DEMO' AND pn_opnome LIKE 'BIL.%'")
-        oMenu.Execute("DELETE FROM settbus WHERE sb_prog = 'BSCGBILC'")
-        For Each r As DataRow In dttSettings.Rows
-            oMenu.SaveSettingBus(r(0), r(1), r(2), r(3), r(4))
-        Next
-        For Each f As String In Directory.GetFiles(oMenu.App.PrintDir).Except(aFile)
-            File.Delete(f)
-        Next
     End Sub
 
     Private Function Maschera() As FRMCGBILC

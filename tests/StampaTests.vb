@@ -2,26 +2,9 @@ Imports System.IO
 
 ''' <summary>Stampa and Stampa video of both forms on the demo journal (DEMO, exercise 2026).</summary>
 Public Class StampaTests
+    Inherits ProvaRipristinata
 
 #Region " Ambiente "
-    ' the print choices Stampa saves (MemorizzaRecent) are put back as they were
-    Private Function Apri(Of T As {FRM__CHIL, New})(ByVal oMenu As CLE__MENU, ByRef dttSet As DataTable) As T
-        dttSet = oMenu.Query("SELECT * FROM settbus WHERE sb_prog = 'BSCGBILC'")
-        oMenu.Execute("DELETE FROM settbus WHERE sb_prog = 'BSCGBILC'")
-        Return Ambiente.Apri(Of T)(oMenu, "DEMO")
-    End Function
-
-    Private Sub Chiudi(ByVal oMenu As CLE__MENU, ByVal frm As Form, ByVal dttSet As DataTable)
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f IsNot frm Then f.Close()
-        Next
-        frm.Close()
-        oMenu.Execute("DELETE FROM settbus WHERE sb_prog = 'BSCGBILC'")
-        For Each r As DataRow In dttSet.Rows
-            oMenu.SaveSettingBus(r("sb_prog"), r("sb_sect"), r("sb_sub"), r("sb_key"), r("sb_value"))
-        Next
-    End Sub
-
     ' the report files a print writes: name (report_company) -> text
     Private Function Stampa(ByVal oMenu As CLE__MENU, ByVal a As Action) As Dictionary(Of String, String)
         Dim lPrima As New List(Of String)(Directory.GetFiles(oMenu.App.PrintDir))
@@ -62,8 +45,7 @@ Public Class StampaTests
 
     <Fact>
     Public Sub StampaVideo_DittaDemo_SetteReportConLeFormuleDelPeriodo()
-        Dim oMenu As CLE__MENU = NuovoMenu(), dttSet As DataTable = Nothing
-        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, dttSet)
+        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, "DEMO")
         Try
             Stampe(frm, True, aTutte)
             frm.optRgTutte.Checked = True
@@ -86,14 +68,13 @@ Public Class StampaTests
             Assert.Equal(0L, CLng(oMenu.Execute("SELECT count(*) FROM tsaldic WHERE instid = @i", "@i", frm.lIITSaldic)))
             Assert.Empty(Messaggi(oMenu))
         Finally
-            Chiudi(oMenu, frm, dttSet)
+            frm.Close()
         End Try
     End Sub
 
     <Fact>
     Public Sub Elabora_ScriveISaldiDelGiornaleInTsaldic()
-        Dim oMenu As CLE__MENU = NuovoMenu(), dttSet As DataTable = Nothing
-        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, dttSet)
+        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, "DEMO")
         Dim strDatIni As String = "", dUtile As Decimal
         Try
             Assert.Equal(2026, Elabora(frm, 0, "E", True, strDatIni, dUtile))
@@ -113,14 +94,13 @@ Public Class StampaTests
             Elabora(frm, 0, "E", True, strDatIni, dUtile, True)
             Assert.Equal(0L, CLng(oMenu.Execute("SELECT count(*) FROM tsaldic WHERE instid = @i AND sa_tipo IN ('M', 'X', 'G')", "@i", frm.lIITSaldic)))
         Finally
-            Chiudi(oMenu, frm, dttSet)
+            frm.Close()
         End Try
     End Sub
 
     <Fact>
     Public Sub Elabora_TipoRegistrazioniChiusureEdEsercizioCambianoIlRisultato()
-        Dim oMenu As CLE__MENU = NuovoMenu(), dttSet As DataTable = Nothing
-        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, dttSet)
+        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, "DEMO")
         Dim strDatIni As String = "", dUtile As Decimal
         Try
             Elabora(frm, 0, "N", True, strDatIni, dUtile)
@@ -139,14 +119,13 @@ Public Class StampaTests
             Assert.Equal("01/01/2025", strDatIni)
             Assert.Equal(2000D, dUtile)
         Finally
-            Chiudi(oMenu, frm, dttSet)
+            frm.Close()
         End Try
     End Sub
 
     <Fact>
     Public Sub Stampa_LayoutDelBilancioEConfrontoConLeDateDellEsercizioPrecedente()
-        Dim oMenu As CLE__MENU = NuovoMenu(), dttSet As DataTable = Nothing
-        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, dttSet)
+        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, "DEMO")
         Try
             Stampe(frm, True, "ckStBilancio")
             frm.ckConfronta.Checked = True
@@ -159,14 +138,13 @@ Public Class StampaTests
             Assert.Equal({"BSCGBIL3_DEMO"}, d.Keys)
             Assert.Contains("PERIODOPREC = 'N'", d("BSCGBIL3_DEMO"))
         Finally
-            Chiudi(oMenu, frm, dttSet)
+            frm.Close()
         End Try
     End Sub
 
     <Fact>
     Public Sub Stampa_DueDitteScelteConLoZoom_StampanteChiestaSoloPerLaPrima()
-        Dim oMenu As CLE__MENU = NuovoMenu(), dttSet As DataTable = Nothing
-        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, dttSet)
+        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, "DEMO")
         Dim nRichieste As Integer = 0
         Dim tm As New Timer With {.Interval = 100}
         ' answers the modal dialogs: ticks DEMO and DEMO2 in the companies' zoom, confirms the printer
@@ -205,14 +183,13 @@ Public Class StampaTests
             Assert.True(oMenu.ReportSetprinter And Not oMenu.ReportUseLastPrinter)
         Finally
             tm.Stop()
-            Chiudi(oMenu, frm, dttSet)
+            frm.Close()
         End Try
     End Sub
 
     <Fact>
     Public Sub Stampa_ControlliRifiutanoLeScelteIncomplete()
-        Dim oMenu As CLE__MENU = NuovoMenu(), dttSet As DataTable = Nothing
-        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, dttSet)
+        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, "DEMO")
         Dim Rifiuta = Sub(strAtteso As String)
                           Messaggi(oMenu).Clear()
                           Assert.Empty(Stampa(oMenu, Sub() frm.Stampa(0)))
@@ -240,14 +217,13 @@ Public Class StampaTests
             frm.ckRatei.Checked = True
             Rifiuta("Esegui il calcolo anche alla data di inizio elaborazione")
         Finally
-            Chiudi(oMenu, frm, dttSet)
+            frm.Close()
         End Try
     End Sub
 
     <Fact>
     Public Sub Stampa_EsercizioInesistente_NessunReportEIlLogVieneOfferto()
-        Dim oMenu As CLE__MENU = NuovoMenu(), dttSet As DataTable = Nothing
-        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, dttSet)
+        Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, "DEMO")
         Try
             Stampe(frm, True, "ckStBilancio")
             frm.optEsAltro.Checked = True
@@ -259,14 +235,13 @@ Public Class StampaTests
             Assert.Equal(frm.oCleBilc.LogFileName, np.Parameters)
             Assert.Contains("esercizio 1999 inesistente", File.ReadAllText(np.Parameters))
         Finally
-            Chiudi(oMenu, frm, dttSet)
+            frm.Close()
         End Try
     End Sub
 
     <Fact>
     Public Sub FRMCGBILC_F_StampaVideo_TreReport()
-        Dim oMenu As CLE__MENU = NuovoMenu(), dttSet As DataTable = Nothing
-        Dim frm As FRMCGBILC_F = Apri(Of FRMCGBILC_F)(oMenu, dttSet)
+        Dim frm As FRMCGBILC_F = Apri(Of FRMCGBILC_F)(oMenu, "DEMO")
         Try
             Assert.Empty(Stampa(oMenu, Sub() frm.Stampa(0)))
             Assert.Equal({"Selezionare almeno un tipo di stampa"}, Messaggi(oMenu))
@@ -279,7 +254,7 @@ Public Class StampaTests
             Assert.Contains("{TSALDIC.SA_TIPO} In ['C', 'F'] And {TSALDIC.SA_SALDO} <> 0", d("BSCGBILD_DEMO"))
             Assert.Equal("Elaborazione completata", Messaggi(oMenu).Last())
         Finally
-            Chiudi(oMenu, frm, dttSet)
+            frm.Close()
         End Try
     End Sub
 End Class
