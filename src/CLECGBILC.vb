@@ -103,11 +103,7 @@ Public Class CLECGBILC
 
     ' p = name, value, name, value ...
     Private Function Cmd(ByVal sql As String, ByVal p() As Object) As NpgsqlCommand
-        Dim c As New NpgsqlCommand(sql, cn)
-        For i As Integer = 0 To p.Length - 2 Step 2
-            c.Parameters.AddWithValue(CStr(p(i)), If(p(i + 1), DBNull.Value))
-        Next
-        Return c
+        Return CLE__MENU.Comando(cn, sql, p)
     End Function
 
     Private Function Q(ByVal sql As String, ByVal ParamArray p() As Object) As DataTable

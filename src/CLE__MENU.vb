@@ -37,7 +37,7 @@ Public Class CLE__MENU
     End Function
 
     ' aParam holds name/value pairs: "@ditta", "DEMO", ...
-    Private Shared Function Comando(ByVal conn As NpgsqlConnection, ByVal strSql As String, ByVal aParam() As Object) As NpgsqlCommand
+    Friend Shared Function Comando(ByVal conn As NpgsqlConnection, ByVal strSql As String, ByVal aParam() As Object) As NpgsqlCommand
         Dim cmd As New NpgsqlCommand(strSql, conn)
         For i As Integer = 0 To aParam.Length - 2 Step 2
             cmd.Parameters.AddWithValue(CStr(aParam(i)), If(aParam(i + 1), DBNull.Value))

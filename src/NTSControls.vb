@@ -100,12 +100,11 @@ Public Class NTSPanel
     End Sub
 End Class
 
-''' <summary>Check box: checked means NTSCheckValue, unchecked NTSUnCheckValue.</summary>
-Public Class NTSCheckBox
+''' <summary>What check box and option button share: the checked value and the description.</summary>
+Public MustInherit Class NTSCheckEdit
     Inherits CheckEdit
 
     Public Property NTSCheckValue As String = "S"
-    Public Property NTSUnCheckValue As String = "N"
 
     Public Property EditValue As Object
         Get
@@ -119,10 +118,21 @@ Public Class NTSCheckBox
     ' The description given by NTSSetParam (the field's help), shown as tooltip.
     Public Property NTSDescription As String = ""
 
-    Public Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strText As String, ByVal strCheckValue As String, ByVal strUnCheckValue As String)
+    Protected Sub NTSSetParam(ByVal strText As String, ByVal strCheckValue As String)
         NTSDescription = strText
         NTSImpostaTooltip(Me, strText)
         NTSCheckValue = strCheckValue
+    End Sub
+End Class
+
+''' <summary>Check box: checked means NTSCheckValue, unchecked NTSUnCheckValue.</summary>
+Public Class NTSCheckBox
+    Inherits NTSCheckEdit
+
+    Public Property NTSUnCheckValue As String = "N"
+
+    Public Overloads Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strText As String, ByVal strCheckValue As String, ByVal strUnCheckValue As String)
+        NTSSetParam(strText, strCheckValue)
         NTSUnCheckValue = strUnCheckValue
     End Sub
 End Class
@@ -132,30 +142,14 @@ End Class
 ''' CheckedChanged is raised first); clicking a checked one leaves it checked.
 ''' </summary>
 Public Class NTSRadioButton
-    Inherits CheckEdit
-
-    Public Property NTSCheckValue As String = "S"
+    Inherits NTSCheckEdit
 
     Public Sub New()
         AutoCheck = False
     End Sub
 
-    Public Property EditValue As Object
-        Get
-            Return Checked
-        End Get
-        Set(ByVal value As Object)
-            Checked = If(TypeOf value Is String, CStr(value) = NTSCheckValue, CBool(value))
-        End Set
-    End Property
-
-    ' The description given by NTSSetParam (the field's help), shown as tooltip.
-    Public Property NTSDescription As String = ""
-
-    Public Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strText As String, ByVal strCheckValue As String)
-        NTSDescription = strText
-        NTSImpostaTooltip(Me, strText)
-        NTSCheckValue = strCheckValue
+    Public Overloads Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strText As String, ByVal strCheckValue As String)
+        NTSSetParam(strText, strCheckValue)
     End Sub
 
     Protected Overrides Sub OnClick(ByVal e As EventArgs)

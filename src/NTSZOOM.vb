@@ -16,8 +16,6 @@ Public Class NTSZOOM
         Select Case strZoom
             Case "ZOOMTABMAST"
                 dtt = oMenu.Query("SELECT tb_codmast AS codice, tb_desmast AS descrizione FROM tabmast WHERE codpcon = @p ORDER BY 1", "@p", oPatb.strCodPdc)
-            Case "ZOOMANAGRA"
-                dtt = oMenu.Query("SELECT an_conto AS codice, an_descr1 AS descrizione FROM anagra WHERE codditt = @d ORDER BY 1", "@d", strDitta)
             Case "ZOOMFXDI", "ZOOMTABAZI"
                 dtt = oMenu.Query("SELECT codditt AS codice, tb_azrags AS descrizione FROM tabazi ORDER BY 1")
             Case Else
