@@ -23,7 +23,6 @@ Public Class CLECGBILC
     Private dsPrel As DataSet
     Private strDittaCorr As String = ""
     Private strPconCorr As String = ""
-    Private strDittaPrel As String = ""
     Private bLogAperto As Boolean
     Private strUltErr As String = ""
 
@@ -40,7 +39,7 @@ Public Class CLECGBILC
         Public Tipo As String
         Public Conto, Gruppo, Classe, CodMast, SezBil, Indiidd As Integer
         Public Descr, Segno, Irap, DesM, DesX, DesG As String
-        Public Saldo, Saldin, Dare, Avere, Conf, Perc, UltMese, ProgD, ProgA As Decimal
+        Public Saldo, Saldin, Conf, Perc, UltMese As Decimal
         Public Tiene As Boolean
     End Class
 
@@ -163,8 +162,7 @@ Public Class CLECGBILC
 #Region "Company, accounts, preliminary operations"
 
     Public Sub LeggiDatiDitta(ByVal strDitta As String, ByVal dtt As DataTable)
-        ' the grid is loaded at Load, before the company is read: its rows are read again for the company read here
-        If Db(Function()
+        Db(Function()
                dtt.Clear()
                Using da As New NpgsqlDataAdapter(Cmd("SELECT * FROM tabazi WHERE codditt = @d", {"@d", strDitta}))
                    da.Fill(dtt)
@@ -174,7 +172,7 @@ Public Class CLECGBILC
                strPconCorr = NTSCStr(dtt.Rows(0)("tb_azcodpcon"))
                _strStrutturaCodiciConto = NTSCStr(dtt.Rows(0)("tb_azstrcon"))
                Return True
-           End Function) AndAlso dsPrel IsNot Nothing AndAlso strDitta <> strDittaPrel Then CaricaPrel()
+           End Function)
     End Sub
 
     Public Function TestControp(ByVal nConto As Integer, ByRef strDescr As String) As Boolean
@@ -202,26 +200,19 @@ Public Class CLECGBILC
                 dt.Columns.Add(New DataColumn(c, t) With {.DefaultValue = If(t Is GetType(String), CObj(""), If(t Is GetType(Decimal), CObj(0D), CObj(0)))})
             Next
             ds.Tables.Add(dt)
-            CaricaPrel()
+            Db(Function()
+                   Using da As New NpgsqlDataAdapter(Cmd("SELECT p.pr_contodare AS pn_contodare, coalesce(a.an_descr1, '') AS xx_contodare, p.pr_contoavere AS pn_contoavere, " &
+                       "coalesce(b.an_descr1, '') AS xx_contoavere, p.pr_importo AS pn_importo, p.pr_note AS pn_note FROM prelim p " &
+                       "LEFT JOIN anagra a ON a.codditt = p.codditt AND a.an_conto = p.pr_contodare " &
+                       "LEFT JOIN anagra b ON b.codditt = p.codditt AND b.an_conto = p.pr_contoavere WHERE p.codditt = @d ORDER BY p.pr_riga", {"@d", DittaCorr()}))
+                       da.Fill(dt)
+                   End Using
+                   dt.AcceptChanges()
+                   Return True
+               End Function)
         Catch ex As Exception
             Errore(ex.Message)
         End Try
-    End Sub
-
-    Private Sub CaricaPrel()
-        Dim dt As DataTable = dsPrel.Tables("PRINOT")
-        strDittaPrel = DittaCorr()
-        Db(Function()
-               dt.Clear()
-               Using da As New NpgsqlDataAdapter(Cmd("SELECT p.pr_contodare AS pn_contodare, coalesce(a.an_descr1, '') AS xx_contodare, p.pr_contoavere AS pn_contoavere, " &
-                   "coalesce(b.an_descr1, '') AS xx_contoavere, p.pr_importo AS pn_importo, p.pr_note AS pn_note FROM prelim p " &
-                   "LEFT JOIN anagra a ON a.codditt = p.codditt AND a.an_conto = p.pr_contodare " &
-                   "LEFT JOIN anagra b ON b.codditt = p.codditt AND b.an_conto = p.pr_contoavere WHERE p.codditt = @d ORDER BY p.pr_riga", {"@d", DittaCorr()}))
-                   da.Fill(dt)
-               End Using
-               dt.AcceptChanges()
-               Return True
-           End Function)
     End Sub
 
     ' checks the grid rows (accounts exist, amount not zero), fills the descriptions, saves them for the current company
@@ -285,7 +276,7 @@ Public Class CLECGBILC
                             ByVal bRatei As Boolean, ByVal bRateiDatIni As Boolean, ByVal bAmmortamenti As Boolean, ByVal bAmmFiscali As Boolean,
                             ByVal strTipoAmm As String, ByVal strAmmPercAbb As String, ByVal bAmmVenduti As Boolean, ByVal bAmmPlusMinus As Boolean,
                             ByVal bAmmConsProvv As Boolean, ByVal bAmmValRes As Boolean, ByVal bStanziamenti As Boolean,
-                            ByVal bRiapriRB As Boolean, ByVal bRBCliente As Boolean, ByVal nRBMastro As Integer, ByVal bProgressivi As Boolean,
+                            ByVal bRiapriRB As Boolean, ByVal bRBCliente As Boolean, ByVal nRBMastro As Integer, ByVal bVisProgram As Boolean,
                             ByVal bArrotonda As Boolean, ByVal nContrSp As Integer, ByVal nContrCe As Integer, ByVal nContrCo As Integer, ByVal nContrCr As Integer,
                             ByVal bConsPerPrec As Boolean, ByVal bSaldiZero As Boolean, ByVal bSaldiZeroAnno As Boolean, ByVal bConsPdc As Boolean,
                             ByVal bNoChiusura As Boolean, ByVal strDtChiu As String, ByVal bMemBil As Boolean, ByVal nCodBil As Integer, ByVal strDesBil As String,
@@ -330,14 +321,16 @@ Public Class CLECGBILC
                 If strTipoReg = "E" AndAlso Not bConsolidato AndAlso strDitta = DittaCorr() Then
                     bGen = GeneraIntegrative(strDitta, nEs, dFin, bRiapriRB, bRBCliente, nRBMastro, NTSCInt(az.Rows(0)("tb_azcontoeff")))
                 End If
-                Dim strPar As String = Fmt(dFin) & ";" & strOpNomeElab
-                If bRatei Then
-                    Evento("CALCRATEI:" & strDitta, strPar)
-                    If bRateiDatIni Then Evento("CALCRATEI:" & strDitta, Fmt(dIni) & ";" & strOpNomeElab)
-                End If
-                If bAmmortamenti Then Evento("CALCAMMTI:" & strDitta, strPar & ";" & If(bAmmFiscali, "F", "C") & ";" & strTipoAmm & ";" & strAmmPercAbb & ";" &
-                                             SN(bAmmVenduti) & ";" & SN(bAmmPlusMinus) & ";" & SN(bAmmConsProvv) & ";" & SN(bAmmValRes))
-                If bStanziamenti Then Evento("CALCSTANZ:" & strDitta, strPar)
+                ' the preliminary programs chosen, at a period's end date
+                Dim Preliminari As Action(Of Date) = Sub(d As Date)
+                                                         Dim strPar As String = Fmt(d) & ";" & strOpNomeElab
+                                                         If bRatei Then Evento("CALCRATEI:" & strDitta, strPar)
+                                                         If bAmmortamenti Then Evento("CALCAMMTI:" & strDitta, strPar & ";" & If(bAmmFiscali, "F", "C") & ";" & strTipoAmm & ";" & strAmmPercAbb & ";" &
+                                                                                      SN(bAmmVenduti) & ";" & SN(bAmmPlusMinus) & ";" & SN(bAmmConsProvv) & ";" & SN(bAmmValRes))
+                                                         If bStanziamenti Then Evento("CALCSTANZ:" & strDitta, strPar)
+                                                     End Sub
+                Preliminari(dFin)
+                If bRatei AndAlso bRateiDatIni Then Evento("CALCRATEI:" & strDitta, Fmt(dIni) & ";" & strOpNomeElab)
                 If bGen OrElse bRatei OrElse bAmmortamenti OrElse bStanziamenti Then Evento("STPMOVPRE:" & strDitta & ";" & Fmt(dFin), "")
 
                 ' accounts of the companies (the head company's data first)
@@ -361,17 +354,9 @@ Public Class CLECGBILC
                 For Each k As Integer In mv.Keys
                     If Not acc.ContainsKey(k) Then Errore("Conto " & k & " movimentato ma non presente nel piano dei conti: ignorato")
                 Next
-                Applica(acc, mv, Sub(r, v)
-                                     r.Dare = v(0)
-                                     r.Avere = v(1)
-                                     r.Saldo = v(0) - v(1)
-                                 End Sub)
+                Applica(acc, mv, Sub(r, v) r.Saldo = v(0) - v(1))
                 If bSaldoIni AndAlso dIni > esIni Then Applica(acc, Mov(esIni, dIni.AddDays(-1)), Sub(r, v) r.Saldin = v(0) - v(1))
                 If bUltimoMese Then Applica(acc, Mov(If(dIni > New Date(dFin.Year, dFin.Month, 1), dIni, New Date(dFin.Year, dFin.Month, 1)), dFin), Sub(r, v) r.UltMese = v(0) - v(1))
-                If bProgressivi Then Applica(acc, Mov(esIni, dFin), Sub(r, v)
-                                                                        r.ProgD = v(0)
-                                                                        r.ProgA = v(1)
-                                                                    End Sub)
                 If bConfronta Then
                     Dim ec As DataRow = EsRow(strDitta, Esercizio(strDitta, NTSCInt(strEsConf), nEs))
                     If ec Is Nothing Then Return Errore("Esercizio di confronto " & strEsConf & " inesistente")
@@ -379,17 +364,8 @@ Public Class CLECGBILC
                     If Not DataDa(strConfDtIni, CDate(ec("tb_dtinies")), c1) OrElse Not DataDa(strConfDtFin, CDate(ec("tb_dtfines")), c2) Then Return Errore("Periodo di confronto non valido")
                     strConfDtIni = Fmt(c1)
                     strConfDtFin = Fmt(c2)
-                    If bConfElabPrel Then
-                        Dim o As Object = Sc("SELECT max(mb_codbil) FROM membil WHERE codditt = @d AND mb_dtini = @a AND mb_dtfin = @b", "@d", strDitta, "@a", c1, "@b", c2)
-                        If IsDBNull(o) Then Return Errore("Nessun bilancio memorizzato per il periodo " & strConfDtIni & " - " & strConfDtFin)
-                        Dim mb As New Dictionary(Of Integer, Decimal())
-                        For Each r As DataRow In Q("SELECT mb_conto, mb_saldo FROM membild WHERE codditt = @d AND mb_codbil = @c", "@d", strDitta, "@c", o).Rows
-                            mb(NTSCInt(r(0))) = {NTSCDec(r(1)), 0D}
-                        Next
-                        Applica(acc, mb, Sub(r, v) r.Conf = v(0))
-                    Else
-                        Applica(acc, Mov(c1, c2), Sub(r, v) r.Conf = v(0) - v(1))
-                    End If
+                    If bConfElabPrel Then Preliminari(c2)
+                    Applica(acc, Mov(c1, c2), Sub(r, v) r.Conf = v(0) - v(1))
                 End If
 
                 If bArrotonda Then Arrotonda(acc, {0, nContrSp, nContrCe, nContrCo, nContrCr})
@@ -416,7 +392,7 @@ Public Class CLECGBILC
                 If Not bSoloSottoconti Then
                     Dim subt As New Dictionary(Of String, Riga)
                     For Each r As Riga In lst
-                        If r.Tipo = "S" OrElse Riepilogato(r.Tipo, nRiepiloga) Then Somma(subt, "M", r)
+                        Somma(subt, "M", r)
                         If r.Classe <> 0 Then Somma(subt, "X", r)
                         Somma(subt, "G", r)
                     Next
@@ -433,9 +409,9 @@ Public Class CLECGBILC
                     For i As Integer = 0 To lst.Count - 1
                         Dim r As Riga = lst(i)
                         Ins("tsaldic", "codditt, instid, sa_riga, sa_tipo, sa_conto, sa_descr, sa_gruppo, sa_classe, sa_mastro, sa_sotcon, sa_codmast, sa_sezbil, " &
-                            "sa_segnogruppo, sa_saldo, sa_saldin, satotdare, satotavere, sa_saldoconf, sa_perc, sa_ultmese, sa_progdare, sa_progavere, sa_indiidd, sa_irap",
+                            "sa_segnogruppo, sa_saldo, sa_saldin, satotdare, satotavere, sa_saldoconf, sa_perc, sa_ultmese, sa_indiidd, sa_irap",
                             strDitta, lIITSaldic, i + 1, r.Tipo, r.Conto, Left(r.Descr, 60), r.Gruppo, r.Classe, r.CodMast, r.Conto Mod 100000, r.CodMast, r.SezBil,
-                            r.Segno, r.Saldo, r.Saldin, r.Dare, r.Avere, r.Conf, r.Perc, r.UltMese, r.ProgD, r.ProgA, r.Indiidd, r.Irap)
+                            r.Segno, r.Saldo, r.Saldin, Math.Max(r.Saldo, 0D), Math.Max(-r.Saldo, 0D), r.Conf, r.Perc, r.UltMese, r.Indiidd, r.Irap)
                     Next
                     If bSezCont Then ScriviBilanc(strDitta, lIITBilanc, lst, nLivSezCont, nRiepiloga)
                     If bIrap Then
@@ -558,8 +534,7 @@ Public Class CLECGBILC
                                .Segno = r.Segno, .Irap = "N", .Descr = If(t = "M", r.DesM, If(t = "X", r.DesX, r.DesG))}
             subt(k) = s
         End If
-        s.Saldo += r.Saldo : s.Saldin += r.Saldin : s.Dare += r.Dare : s.Avere += r.Avere
-        s.Conf += r.Conf : s.UltMese += r.UltMese : s.ProgD += r.ProgD : s.ProgA += r.ProgA
+        s.Saldo += r.Saldo : s.Saldin += r.Saldin : s.Conf += r.Conf : s.UltMese += r.UltMese
     End Sub
 
     ' two columns per section: debit-natured groups left, credit-natured right (shown positive)
@@ -589,14 +564,17 @@ Public Class CLECGBILC
         End Select
     End Function
 
-    ' integrated entries at the period end: saved preliminary operations and reopened receipts (RB)
+    ' integrated entries at the period end: the rows of the grid of preliminary operations and reopened receipts (RB)
     Private Function GeneraIntegrative(ByVal d As String, ByVal nEs As Integer, ByVal dFin As Date, ByVal bRB As Boolean, ByVal bRBCli As Boolean,
                                        ByVal nRBMastro As Integer, ByVal nContoEff As Integer) As Boolean
         Ex("DELETE FROM prinot WHERE codditt = @d AND pn_integr = 'S' AND pn_opnome = @o", "@d", d, "@o", strOpNomeElab)
         Dim op As New List(Of Object())
-        For Each r As DataRow In Q("SELECT pr_contodare, pr_contoavere, pr_importo, pr_note FROM prelim WHERE codditt = @d ORDER BY pr_riga", "@d", d).Rows
-            op.Add({r(0), r(1), r(2), If(NTSCStr(r(3)) = "", "OPERAZIONE PRELIMINARE", r(3))})
-        Next
+        If dsPrel IsNot Nothing AndAlso dsPrel.Tables.Contains("PRINOT") Then
+            ' the grid's blank new row has no amount
+            For Each r As DataRow In dsPrel.Tables("PRINOT").Select("pn_importo <> 0")
+                op.Add({r("pn_contodare"), r("pn_contoavere"), r("pn_importo"), If(NTSCStr(r("pn_note")) = "", "OPERAZIONE PRELIMINARE", r("pn_note"))})
+            Next
+        End If
         If bRB Then
             Dim nDare As Integer = 0
             If Not bRBCli Then nDare = NTSCInt(Sc("SELECT min(an_conto) FROM anagra WHERE codditt = @d AND an_codmast = @m", "@d", d, "@m", nRBMastro))

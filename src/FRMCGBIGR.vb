@@ -657,7 +657,7 @@ Partial Public Class FRMCGBIGR
     End Sub
 
     Public Overridable Sub tlbGuida_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbGuida.ItemClick
-        SendKeys.Send("{F1}")
+        Guida()
     End Sub
 
     Public Overridable Sub tlbEsci_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbEsci.ItemClick

@@ -202,8 +202,8 @@ Partial Public Class FRMCGBILC
   End Sub
 
   Public Overridable Sub tlbGuida_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbGuida.ItemClick
-    ' F1 is sent as a keystroke so the usual help handling runs for the active control.
-    SendKeys.SendWait("{F1}")
+    ' The help of the active control, as F1 shows it.
+    Guida()
   End Sub
 
   Public Overridable Sub tlbEsci_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbEsci.ItemClick

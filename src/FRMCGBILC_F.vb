@@ -854,8 +854,8 @@ Partial Class FRMCGBILC_F
         End Try
     End Sub
     Public Overridable Sub tlbGuida_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbGuida.ItemClick
-        ' Help opens by sending F1 to the form rather than by a direct call.
-        System.Windows.Forms.SendKeys.SendWait("{F1}")
+        ' The help of the active control, as F1 shows it.
+        Guida()
     End Sub
     Public Overridable Sub tlbEsci_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbEsci.ItemClick
         Me.Close()

@@ -49,14 +49,19 @@ Public Class FRM__CHIL
         RaiseEvent ActivatedFirst(Me, EventArgs.Empty)
     End Sub
 
-    ''' <summary>F1: the help of the active control, the description given to it with NTSSetParam.</summary>
+    ''' <summary>F1: the help of the active control.</summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
         If keyData <> Keys.F1 Then Return MyBase.ProcessCmdKey(msg, keyData)
+        Guida()
+        Return True
+    End Function
+
+    ''' <summary>The help of the active control: the description given to it with NTSSetParam.</summary>
+    Public Sub Guida()
         Dim ctrl As Control = ActiveControl
         Dim pi As PropertyInfo = If(ctrl Is Nothing, Nothing, ctrl.GetType().GetProperty("NTSDescription"))
         oApp.MsgBoxInfo(Text & vbCrLf & If(pi Is Nothing, "", CLN__STD.NTSCStr(pi.GetValue(ctrl, Nothing))))
-        Return True
-    End Function
+    End Sub
 
     ''' <summary>Shows the entity's messages for the operator (event MSGERR).</summary>
     Public Overridable Sub GestisciEventiEntity(ByVal sender As Object, ByRef e As NTSEventArgs)

@@ -339,15 +339,20 @@ Public Class NTSGridView
     End Sub
 
     Private Sub TogliRigaNuova()
+        ' Mono raises RowLeave on every cell change: a new row the user is still on stays
+        If oGrid.Griglia.ContainsFocus AndAlso RigaNuova(FocusedRowHandle) Then Return
         If oRigaNuova IsNot Nothing AndAlso oRigaNuova.RowState = DataRowState.Added Then oRigaNuova.Delete()
         oRigaNuova = Nothing
     End Sub
 
-    ' NTSAllowInsert: Down on the last row, or entering an empty grid, adds a new row at the bottom.
+    ' NTSAllowInsert: Down on the last row, or entering an empty grid, adds a new row at the bottom;
+    ' the row left is checked and saved first, and a refused row keeps the user on it.
     Private Sub Griglia_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         If e.KeyData = Keys.Down AndAlso FocusedRowHandle = RowCount - 1 AndAlso PuoInserire() Then
             e.Handled = True
-            NuovaRiga()
+            oGrid.Griglia.EndEdit()
+            LasciaRiga(FocusedRowHandle, True)
+            If Not bRigaModificata Then NuovaRiga()
         End If
     End Sub
 

@@ -12,6 +12,8 @@ Module Program
         Dim oApp As New CLE__APP
         Dim oMenu As New CLE__MENU(oApp)
         Dim strDitta As String = If(args.Length > 1, args(1), "")
+        ' the application's current company, as the suite's menu sets it at login: the one given, else the first
+        oApp.Ditta = oMenu.CambioDitta(Nothing, strDitta, "", "", 0, 0, 0, 0, 0, 0, False, False)
         Dim frm As Form
         If args.Length > 0 AndAlso args(0).ToUpper() = "FRMCGBILC_F" Then
             Dim frmF As New FRMCGBILC_F

@@ -34,6 +34,8 @@ Public Module Ambiente
 
     Public Function Apri(Of T As {FRM__CHIL, New})(ByVal oMenu As CLE__MENU, ByVal strDitta As String) As T
         Dim frm As New T
+        ' the application's current company, as the start sets it
+        oMenu.App.Ditta = strDitta
         Assert.True(CallByName(frm, "Init", CallType.Method, oMenu, New CLE__CLDP, strDitta))
         frm.Show()
         Application.DoEvents()

@@ -3,8 +3,12 @@ Public Class AperturaTests
     Public Sub FRMCGBILC_LeggeLaDittaERipristinaLeImpostazioni()
         Dim oMenu As CLE__MENU = NuovoMenu()
         oMenu.SaveSettingBus("BSCGBILC", "RECENT", ".", "Stampa", "1")
+        oMenu.SaveSettingBus("BSCGBILC", "RECENT", ".", "Patrimoniale", "20100002")
         Dim frm As FRMCGBILC = Apri(Of FRMCGBILC)(oMenu, "DEMO")
         Try
+            ' the remembered offset account is checked at Load against the application's company
+            Assert.Equal({"20100002", "UTILE D'ESERCIZIO"}, {frm.edContrSp.Text, frm.lbContrSp.Text})
+            Assert.Empty(Messaggi(oMenu))
             Assert.Equal("PDC1", frm.dttDitta.Rows(0)("tb_azcodpcon").ToString())
             Assert.Contains("DEMO", frm.Text)
             Assert.True(frm.ckStBilancio.Checked)
@@ -13,6 +17,7 @@ Public Class AperturaTests
         Finally
             frm.Close()
             oMenu.SaveSettingBus("BSCGBILC", "RECENT", ".", "Stampa", "0")
+            oMenu.SaveSettingBus("BSCGBILC", "RECENT", ".", "Patrimoniale", "0")
         End Try
     End Sub
 

@@ -56,7 +56,7 @@ Public Class GrigliaTests
     End Function
 
     <Fact>
-    Public Sub Griglia_SezioniInOrdineConIlTotale_NonModaleLiberaGliIdAllaChiusura()
+    Public Sub Griglia_SezioniInOrdineConIlTotaleEISaldiDareAvere_NonModaleLiberaGliIdAllaChiusura()
         Dim frm As FRMCGBILC = Maschera(True)
         Try
             Dim lId As Integer = frm.lIITSaldic
@@ -74,15 +74,34 @@ Public Class GrigliaTests
             g.tlbPrecedente.PerformClick()
             Assert.Equal("CONTI D'ORDINE - ATTIVI", g.lbSezione.Text)
             g.tlbPrimo.PerformClick()
-            Assert.Equal("01.12.102.00001;10200001;6400,00;8500,00;2100,00", Celle(g, "BANCA C/C", g.xxCodice, g.SA_CONTO, g.SA_SALDO, g.SATOTDARE, g.SATOTAVERE))
+            Assert.Equal("01.12.102.00001;10200001;6400,00;6400,00;0,00", Celle(g, "BANCA C/C", g.xxCodice, g.SA_CONTO, g.SA_SALDO, g.SATOTDARE, g.SATOTAVERE))
             Assert.Equal("01.12.102;0;7800,00", Celle(g, "DISPONIBILITA' LIQUIDE", g.xxCodice, g.SA_CONTO, g.SA_SALDO))
             Assert.Equal("2100,00", Celle(g, "CREDITI VERSO CLIENTI", g.SA_SALDO))
             Assert.Equal(-1, Riga(g, "BIANCHI SRL"))
+            g.tlbSuccessivo.PerformClick()
+            Assert.Equal("-10000,00;0,00;10000,00", Celle(g, "CAPITALE SOCIALE", g.SA_SALDO, g.SATOTDARE, g.SATOTAVERE))
             ' the grid keeps the run's ids, the form has taken new ones
             Assert.NotEqual(lId, frm.lIITSaldic)
             Assert.True(Righe(lId) > 0)
             g.Close()
             Assert.Equal(0, Righe(lId))
+        Finally
+            frm.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Griglia_RiepilogaNo_IMastriClientiEFornitoriNelTotale()
+        Dim frm As FRMCGBILC = Maschera(True)
+        Try
+            frm.optRiepNo.Checked = True
+            frm.tlbStampaGriglia.PerformClick()
+            Dim g As FRMCGBIGR = Application.OpenForms.OfType(Of FRMCGBIGR)().Single()
+            Assert.Equal("2100,00;2100,00", Celle(g, "CREDITI VERSO CLIENTI", g.SA_SALDO) & ";" & Celle(g, "BIANCHI SRL", g.SA_SALDO))
+            Assert.Equal("TOTALE --> 13.900,00", g.lbSaldo.Text)
+            g.tlbSuccessivo.PerformClick()
+            Assert.Equal("TOTALE --> 13.500,00", g.lbSaldo.Text)
+            g.Close()
         Finally
             frm.Close()
         End Try
@@ -111,7 +130,7 @@ Public Class GrigliaTests
             Dim strStampa As String = File.ReadAllText(FileCartelle().Except(aFile).Single(Function(f) Path.GetFileName(f).StartsWith("GRIGLIA_DEMO_")))
             Assert.Contains("Titolo: STATO PATRIMONIALE - ATTIVITA'", strStampa)
             Assert.Contains("Ditta: DEMO", strStampa)
-            Assert.Matches("01\.12\.102\.00001 +BANCA C/C +8\.500,00 +2\.100,00", strStampa)
+            Assert.Matches("01\.12\.102\.00001 +BANCA C/C +6\.400,00 +0,00", strStampa)
             Assert.DoesNotContain("PASSIVITA'", strStampa)
         Finally
             frm.Close()
@@ -185,14 +204,14 @@ Public Class GrigliaTests
             Assert.Equal("File " & strFile & " creato regolarmente", Messaggi(oMenu).Last())
             Dim aRighe() As String = File.ReadAllLines(strFile)
             Assert.Equal(19, aRighe.Length)
-            Assert.Contains("S010200001" & "BANCA C/C".PadRight(50) & "0000000008500,000000000002100,00", aRighe)
-            Assert.Contains("C010300001" & "ROSSI SPA".PadRight(50) & "0000000002000,000000000002000,00", aRighe)
+            Assert.Contains("S010200001" & "BANCA C/C".PadRight(50) & "0000000006400,000000000000000,00", aRighe)
+            Assert.Contains("C010300001" & "ROSSI SPA".PadRight(50) & "0000000000000,000000000000000,00", aRighe)
             Assert.Contains("F020200002" & "NERI SPA".PadRight(50) & "0000000000000,000000000002000,00", aRighe)
             ' the monthly options do not change the file: it keeps the whole period
             frm.ckMensilizzato.Checked = True
             frm.cbMensilizzato.SelectedValue = 1
             frm.tlbEsportFile.PerformClick()
-            Assert.Contains("S010200001" & "BANCA C/C".PadRight(50) & "0000000008500,000000000002100,00", File.ReadAllLines(strFile))
+            Assert.Contains("S010200001" & "BANCA C/C".PadRight(50) & "0000000006400,000000000000000,00", File.ReadAllLines(strFile))
         Finally
             frm.Close()
         End Try

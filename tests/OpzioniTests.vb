@@ -129,27 +129,26 @@ Public Class OpzioniTests
     End Sub
 
     <Fact>
-    Public Sub BilancioMemorizzato_SiPuoConfrontare()
-        frm.ckConfronta.Checked = True
-        frm.ckConfrontaElabPrel.Checked = True
-        Assert.False(ElaboraComeStampa(frm))
-        Assert.Contains("Nessun bilancio memorizzato per il periodo 01/01/2025 - 31/12/2025", File.ReadAllText(frm.oCleBilc.LogFileName))
-        frm.ckConfronta.Checked = False
+    Public Sub BilancioMemorizzato_ConfrontoConLeElaborazioniPreliminariDelPeriodo()
+        frm.optRgTutte.Checked = True
         frm.optEsPrec.Checked = True
         frm.ckMemBil.Checked = True
         frm.edCodBil.Text = "77"
         frm.edDesBil.Text = "CONSUNTIVO 2025"
         Assert.True(ElaboraComeStampa(frm))
         Assert.Equal("CONSUNTIVO 2025", oMenu.Execute("SELECT mb_desbil FROM membil WHERE codditt = 'DEMO' AND mb_codbil = 77"))
-        Dim dStored As Dictionary(Of Integer, Decimal) = Colonna(frm, "sa_saldo")
-        ' the column is read from the stored rows, not computed again
-        oMenu.Execute("UPDATE membild SET mb_saldo = 1234.5 WHERE mb_codbil = 77 AND mb_conto = 10100001")
-        dStored(10100001) = 1234.5D
+        Dim dStored As Dictionary(Of Integer, Decimal) = oMenu.Query("SELECT mb_conto, mb_saldo FROM membild WHERE mb_codbil = 77").Rows.Cast(Of DataRow).ToDictionary(Function(r) CInt(r(0)), Function(r) CDec(r(1)))
+        Assert.Equal(Colonna(frm, "sa_saldo").OrderBy(Function(k) k.Key), dStored.OrderBy(Function(k) k.Key))
+        ' the accruals program runs for the comparison period too, at its end date; the column is read from the journal
         frm.ckMemBil.Checked = False
         frm.optEsCorr.Checked = True
+        frm.ckRatei.Checked = True
         frm.ckConfronta.Checked = True
         frm.ckConfrontaElabPrel.Checked = True
         Assert.True(ElaboraComeStampa(frm))
+        Dim op As String = frm.oCleBilc.strOpNomeElab
+        Assert.Equal({"BSCGGRAT DEMO 31/12/2025;" & op, "BSCGGRAT DEMO 31/12/2026;" & op},
+                     Application.OpenForms.OfType(Of Programs.ChildProgram).Select(Function(c) c.Program & " " & c.Company & " " & c.Parameters).OrderBy(Function(c) c))
         Assert.Equal(dStored.OrderBy(Function(k) k.Key), Colonna(frm, "sa_saldoconf").OrderBy(Function(k) k.Key))
     End Sub
 
@@ -179,13 +178,12 @@ Public Class OpzioniTests
     End Sub
 
     <Fact>
-    Public Sub SaldoInizialeUltimoMeseEProgressivi_NelleColonneDelBilancio()
+    Public Sub SaldoInizialeEUltimoMese_NelleColonneDelBilancio()
         frm.edDatIni.Text = "01/03/2026"
         frm.edDatFin.Text = "30/04/2026"
         frm.ckEsponiSaldoIni.Checked = True
         Assert.True(ElaboraComeStampa(frm))
         Assert.Equal(6500D, Colonna(frm, "sa_saldin")(10200001))
-        Assert.Equal({8500D, 1000D}, {Colonna(frm, "sa_progdare")(10200001), Colonna(frm, "sa_progavere")(10200001)})
         frm.ckUltimoMese.Checked = True
         Assert.True(ElaboraComeStampa(frm))
         Assert.Equal({2000D, -2000D}, {Colonna(frm, "sa_ultmese")(10200001), Colonna(frm, "sa_ultmese")(10300001)})

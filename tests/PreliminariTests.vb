@@ -23,14 +23,15 @@ Public Class PreliminariTests
         Return frm
     End Function
 
-    ' types a row into the empty grid (or over its first row), the last cell left in edit; bEsci: then leaves the grid (the row is checked and saved)
+    ' types a row into the empty grid (or over its last row), the last cell left in edit; bEsci: then leaves the grid (the row is checked and saved)
     Private Sub Digita(ByVal nDare As Integer, ByVal nAvere As Integer, ByVal dImporto As Decimal, Optional ByVal bEsci As Boolean = True)
         Dim g As DataGridView = frm.grPrel.Griglia
         g.Focus()
         Application.DoEvents()
         Dim aCol() As String = {"pn_contodare", "pn_contoavere", "pn_importo"}, aVal() As Object = {nDare, nAvere, dImporto}
         For i As Integer = 0 To 2
-            g.CurrentCell = g(g.Columns(aCol(i)).Index, 0)
+            g.CurrentCell = g(g.Columns(aCol(i)).Index, g.RowCount - 1)
+            Application.DoEvents()
             g.BeginEdit(True)
             g.EditingControl.Text = aVal(i).ToString()
         Next
@@ -57,6 +58,37 @@ Public Class PreliminariTests
         Dim d As Dictionary(Of Integer, Decimal) = Colonna(frm, "sa_saldo")
         Assert.Equal({dPrima(10200002) + 250.5D, dPrima(40100002) - 250.5D}, {d(10200002), d(40100002)})
         Assert.Equal(dPrima.Where(Function(k) k.Key <> 10200002 AndAlso k.Key <> 40100002), d.Where(Function(k) k.Key <> 10200002 AndAlso k.Key <> 40100002))
+    End Sub
+
+    <Fact>
+    Public Sub Griglia_GiuDopoUnaRigaLaSalvaEAggiungeLaSuccessiva()
+        Maschera()
+        Dim g As DataGridView = frm.grPrel.Griglia
+        Digita(10200002, 40100002, 10D, False)
+        ' Enter, then Down on the last row
+        g.EndEdit()
+        GetType(DataGridView).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New KeyEventArgs(Keys.Down)})
+        Application.DoEvents()
+        Assert.Equal(2, g.RowCount)
+        Digita(10200001, 20100001, 20D)
+        Assert.Empty(Messaggi(oMenu))
+        Assert.Equal({"10200002 40100002 10,00", "10200001 20100001 20,00"}, Salvate().Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
+    End Sub
+
+    <Fact>
+    Public Sub Griglia_SvuotataNonRegistraLeRigheSalvate()
+        oMenu.Execute("INSERT INTO prelim VALUES ('DEMO', 1, 10200002, 40100002, 77, '')")
+        Maschera()
+        Assert.True(ElaboraComeStampa(frm))
+        Dim dPrima As Dictionary(Of Integer, Decimal) = Colonna(frm, "sa_saldo")
+        ' Selezione multipla, then Corrente: the grid is emptied
+        frm.optSelDitta.Checked = True
+        frm.optDittaCorrente.Checked = True
+        Assert.Equal(0, frm.dsPrel.Tables("PRINOT").Rows.Count)
+        Assert.True(ElaboraComeStampa(frm))
+        Dim d As Dictionary(Of Integer, Decimal) = Colonna(frm, "sa_saldo")
+        Assert.Equal({dPrima(10200002) - 77D, dPrima(40100002) + 77D}, {d(10200002), d(40100002)})
+        Assert.Equal(0L, CLng(oMenu.Execute("SELECT count(*) FROM prinot WHERE codditt = 'DEMO' AND pn_opnome = @o", "@o", frm.oCleBilc.strOpNomeElab)))
     End Sub
 
     <Fact>

@@ -98,8 +98,6 @@ Public Class ToolbarTests
         frm.edDatIni.Focus()
         Application.DoEvents()
         frm.tlbGuida.PerformClick()
-        ' What the toolbar's F1 delivers to the focused field (SendKeys needs a window manager).
-        frm.edDatIni.PreProcessMessage(Message.Create(frm.edDatIni.Handle, &H100, New IntPtr(Keys.F1), IntPtr.Zero))
         Assert.Contains("Data inizio", Messaggi(oMenu).Last())
         frm.tlbEsci.PerformClick()
         Assert.False(frm.Visible)

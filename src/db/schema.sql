@@ -157,13 +157,11 @@ CREATE TABLE tsaldic (
   sa_segnogruppo char(1) NOT NULL,
   sa_saldo numeric(18,2) NOT NULL DEFAULT 0,   -- dare - avere
   sa_saldin numeric(18,2) NOT NULL DEFAULT 0,  -- balance before the period start
-  satotdare numeric(18,2) NOT NULL DEFAULT 0,
-  satotavere numeric(18,2) NOT NULL DEFAULT 0,
+  satotdare numeric(18,2) NOT NULL DEFAULT 0,   -- debit balance
+  satotavere numeric(18,2) NOT NULL DEFAULT 0,  -- credit balance, positive
   sa_saldoconf numeric(18,2) NOT NULL DEFAULT 0, -- comparison balance
   sa_perc numeric(9,2) NOT NULL DEFAULT 0,       -- percentage of its section and sign total
   sa_ultmese numeric(18,2) NOT NULL DEFAULT 0,   -- movement of the last month of the period
-  sa_progdare numeric(18,2) NOT NULL DEFAULT 0,  -- running totals from the exercise start
-  sa_progavere numeric(18,2) NOT NULL DEFAULT 0,
   sa_indiidd int NOT NULL DEFAULT 0,
   sa_irap char(1) NOT NULL DEFAULT 'N',
   PRIMARY KEY (codditt, instid, sa_riga)
