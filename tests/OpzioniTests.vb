@@ -23,7 +23,7 @@ Public Module ElaboraDaMaschera
     ' a column of the run's account rows (not the subtotals): account -> value, zeros left out
     Public Function Colonna(ByVal frm As FRMCGBILC, ByVal strCampo As String, Optional ByVal strFiltro As String = "") As Dictionary(Of Integer, Decimal)
         Dim d As New Dictionary(Of Integer, Decimal)
-        For Each r As DataRow In frm.oMenu.Query("SELECT sa_conto, " & strCampo & " FROM tsaldic WHERE instid = @i AND sa_tipo IN ('S', 'C', 'F')" & strFiltro, "@i", frm.lIITSaldic).Rows
+        For Each r As DataRow In frm.oMenu.Query("SELECT sa_conto, " & strCampo & " FROM tsaldic WHERE instid = @i AND sa_tipo IN ('S', 'C', 'F')" & strFiltro & " ORDER BY sa_conto", "@i", frm.lIITSaldic).Rows
             If CDec(r(1)) <> 0 Then d(CInt(r(0))) = CDec(r(1))
         Next
         Return d
