@@ -123,6 +123,7 @@ Partial Public Class FRMCGBIGR
                 ' close.
                 If oCleBilc.ApriStampaGriglia(DittaCorrente, lIITSaldic, nTipoStampa, bStampaSaldizero, nRiepiloga, dsBigr) = False Then
                     Me.Close()
+                    Exit Sub
                 End If
             Else
                 ' The twelve instance ids go with the twelve month columns. nMesi is passed along

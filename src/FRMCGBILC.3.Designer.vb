@@ -427,7 +427,7 @@ Partial Class FRMCGBILC
         '
         'cbStCliFor
         '
-        Me.cbStCliFor.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.cbStCliFor.Cursor = System.Windows.Forms.Cursors.Default
         Me.cbStCliFor.DataSource = Nothing
         Me.cbStCliFor.DisplayMember = ""
         Me.cbStCliFor.Location = New System.Drawing.Point(153, 47)

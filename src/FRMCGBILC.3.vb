@@ -488,7 +488,7 @@ Partial Public Class FRMCGBILC
         '
         'edAmmPercAbb
         '
-        Me.edAmmPercAbb.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.edAmmPercAbb.Cursor = System.Windows.Forms.Cursors.Default
         Me.edAmmPercAbb.EditValue = "0"
         Me.edAmmPercAbb.Location = New System.Drawing.Point(199, 76)
         Me.edAmmPercAbb.Name = "edAmmPercAbb"

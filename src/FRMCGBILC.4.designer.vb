@@ -377,7 +377,7 @@ Partial Class FRMCGBILC
         '
         'edContrSp
         '
-        Me.edContrSp.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.edContrSp.Cursor = System.Windows.Forms.Cursors.Default
         Me.edContrSp.EditValue = "0"
         Me.edContrSp.Location = New System.Drawing.Point(230, 22)
         Me.edContrSp.Name = "edContrSp"

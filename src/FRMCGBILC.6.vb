@@ -15,9 +15,9 @@ Partial Public Class FRMCGBILC
 #Region " Eventi "
 
     ''' <summary>
-    ''' Three exclusive states. With the balance sheet chosen, the options are only hidden and their
-    ''' values stay set. With the simplified form, they are disabled and unchecked. Otherwise, every
-    ''' comparison field is also reset to its default.
+    ''' Three exclusive states. With the balance sheet chosen, the options are enabled and their
+    ''' values stay set. With the simplified form, only the comparison is enabled; the others are
+    ''' disabled and unchecked. Otherwise, every comparison field is also reset to its default.
     ''' </summary>
     Public Overridable Sub GestisciFlagconfronti()
         Dim s As String
@@ -113,6 +113,7 @@ Partial Public Class FRMCGBILC
             ' An empty code means no company was chosen, so the screen closes.
             If DittaCorrente = "" Then
                 Me.Close()
+                Exit Sub
             End If
             Call oCleBilc.LeggiDatiDitta(DittaCorrente, dttDitta)
 

@@ -728,7 +728,7 @@ Partial Class FRMCGBILC_F
         '
         'ckAncheIntegrative
         '
-        Me.ckAncheIntegrative.Cursor = System.Windows.Forms.Cursors.SizeNWSE
+        Me.ckAncheIntegrative.Cursor = System.Windows.Forms.Cursors.Default
         Me.ckAncheIntegrative.Location = New System.Drawing.Point(8, 62)
         Me.ckAncheIntegrative.Name = "ckAncheIntegrative"
         Me.ckAncheIntegrative.NTSCheckValue = "S"

@@ -1072,8 +1072,11 @@ Partial Class FRMCGBILC_F
             ' Non uso più la User Control ma la routine generale oMenu.CambioDitta
             DittaCorrente = oMenu.CambioDitta(oCallParams, DittaCorrente, "BNCGBILC", "", Moduli, ModuliExt, ModuliSup, ModuliSupExt, ModuliPtn, ModuliPtnExt, bChangeDB, bChangeDitta)
 
-            ' Close does not end this method, so the lines below still run with an empty company.
-            If DittaCorrente = "" Then Me.Close()
+            ' An empty code means no company was chosen, so the screen closes.
+            If DittaCorrente = "" Then
+                Me.Close()
+                Exit Sub
+            End If
 
             'ricavo la data contabile della ditta
             oCleBilc.LeggiDatiDitta(DittaCorrente, dttDitta)
