@@ -489,7 +489,7 @@ Partial Public Class FRMCGBILC
     End Sub
 
 
-    Public Overridable Sub grvPrel_SOLNONEXBeforeRowUpdate(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.RowAllowEventArgs) Handles grvPrel.NTSBeforeRowUpdate
+    Public Overridable Sub grvPrel_NTSBeforeRowUpdate(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.RowAllowEventArgs) Handles grvPrel.NTSBeforeRowUpdate
         Try
             ' When SalvaGriglia(False) returns False, the row update is refused.
             If oCleBilc.SalvaGriglia(False) = False Then

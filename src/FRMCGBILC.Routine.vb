@@ -103,13 +103,13 @@ Partial Public Class FRMCGBILC
         End Try
     End Sub
     Public Overridable Sub LeggiDatiDitta(ByVal bFormLoad As Boolean)
-        Dim s1 As Boolean = False
-        Dim s2 As Boolean = False
+        Dim bChangeDB As Boolean = False
+        Dim bChangeDitta As Boolean = False
         Dim s As String
         Try
-            ' s1 and s2 start False. The consolidated controls are shown only when both are True
-            ' after this call.
-            DittaCorrente = oMenu.CambioDitta(oCallParams, DittaCorrente, "BNCGBILC", "", Moduli, ModuliExt, ModuliSup, ModuliSupExt, ModuliPtn, ModuliPtnExt, s1, s2)
+            ' bChangeDB and bChangeDitta start False. The consolidated controls are shown only when
+            ' both are True after this call.
+            DittaCorrente = oMenu.CambioDitta(oCallParams, DittaCorrente, "BNCGBILC", "", Moduli, ModuliExt, ModuliSup, ModuliSupExt, ModuliPtn, ModuliPtnExt, bChangeDB, bChangeDitta)
             ' An empty code means no company was chosen, so the screen closes.
             If DittaCorrente = "" Then
                 Me.Close()
@@ -122,7 +122,7 @@ Partial Public Class FRMCGBILC
             ' selected before.
             optDittaCorrente.Checked = True
 
-            If s1 = False Or s2 = False Then
+            If bChangeDB = False Or bChangeDitta = False Then
                 ckConsolidato.Checked = False
                 tlbCambioDitta.Visible = False
                 fmDitte.Visible = False
