@@ -180,7 +180,7 @@ Partial Public Class FRMCGBILC
     Try
       ' The chart-of-accounts zoom is used only when the ledger field has focus. It takes the
       ' chart code from the company data, so dttDitta must already hold at least one row.
-      If DirectCast(edRBMastro, NTSTextBox).Focused Then
+      If edRBMastro.Focused Then
         'Metodo nuovo per lo zoom
         cleTag.strCodPdc = dttDitta.Rows(0).Item("tb_azcodpcon").ToString()
         SetFastZoom(edRBMastro.Text, cleTag)
@@ -190,7 +190,7 @@ Partial Public Class FRMCGBILC
         ' The field is written only when the zoom returned a different code. Focus goes back to
         ' the field so its Leave check runs when the user moves on.
         If NTSZOOM.strIn <> edRBMastro.Text Then edRBMastro.Text = NTSZOOM.strIn
-        DirectCast(edRBMastro, NTSTextBox).Focus()
+        edRBMastro.Focus()
 
       Else
         NTSCallStandardZoom()

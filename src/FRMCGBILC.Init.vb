@@ -115,7 +115,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub InitControls()
 
-        Call InitControlsBeginEndInit(CType(Me, System.Windows.Forms.Control), False)
+        Call InitControlsBeginEndInit(Me, False)
 
         Try
             Try
@@ -218,7 +218,7 @@ Partial Public Class FRMCGBILC
         Catch ex As Exception
             Dim strError As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
-        Call InitControlsBeginEndInit(CType(Me, System.Windows.Forms.Control), True)
+        Call InitControlsBeginEndInit(Me, True)
     End Sub
 
 End Class

@@ -10,7 +10,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub ckStCliFor_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckStCliFor.CheckedChanged
         Try
-            If CType(ckStCliFor, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If ckStCliFor.Checked = True Then
                 GctlSetVisEnab(cbStCliFor, False)
                 GctlSetVisEnab(tlbStampa, False)
                 GctlSetVisEnab(tlbStampaVideo, False)
@@ -35,7 +35,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub ckMensilizzato_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckMensilizzato.CheckedChanged
         Try
-            If CType(ckMensilizzato, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If ckMensilizzato.Checked = True Then
                 GctlSetVisEnab(cbMensilizzato, False)
                 GctlSetVisEnab(ckSaldoMensile, False)
                 ' A monthly print rules out the balance print, so ckStBilancio is cleared and
@@ -93,7 +93,7 @@ Partial Public Class FRMCGBILC
             ' checking one clears the other three. Each handler acts only when its box becomes
             ' checked, so clearing a box does nothing more. The exception is ckConfronta, whose
             ' unchecked branch resets the comparison fields.
-            If CType(ckConfronta, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If ckConfronta.Checked = True Then
                 GctlSetVisEnab(optConfPrec, False)
                 GctlSetVisEnab(optConfAltro, False)
                 GctlSetVisEnab(edConfDtIni, False)
@@ -124,7 +124,7 @@ Partial Public Class FRMCGBILC
         Try
             ' Clearing ckConfronta here also runs its unchecked branch, which resets optConfPrec
             ' and both comparison dates.
-            If CType(ckPercIncidenza, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If ckPercIncidenza.Checked = True Then
                 ckConfronta.Checked = False
                 ckUltimoMese.Checked = False
                 ckEsponiSaldoIni.Checked = False
@@ -137,7 +137,7 @@ Partial Public Class FRMCGBILC
     'Gestione dell' evento su check Ultimo mese 
     Public Overridable Sub ckUltimoMese_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckUltimoMese.CheckedChanged
         Try
-            If CType(ckUltimoMese, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If ckUltimoMese.Checked = True Then
                 ckConfronta.Checked = False
                 ckPercIncidenza.Checked = False
                 ckEsponiSaldoIni.Checked = False
@@ -150,7 +150,7 @@ Partial Public Class FRMCGBILC
     'Gestione dell' evento su check Esponi saldi iniziali
     Public Overridable Sub ckEsponiSaldoIni_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckEsponiSaldoIni.CheckedChanged
         Try
-            If CType(ckEsponiSaldoIni, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If ckEsponiSaldoIni.Checked = True Then
                 ckConfronta.Checked = False
                 ckUltimoMese.Checked = False
                 ckPercIncidenza.Checked = False
@@ -162,7 +162,7 @@ Partial Public Class FRMCGBILC
     'Gestione dell' evento su check Saldi A Zero
     Public Overridable Sub ckSaldiZero_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckSaldiZero.CheckedChanged
         Try
-            If CType(ckSaldiZero, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If ckSaldiZero.Checked = True Then
                 GctlSetVisEnab(ckSaldiZeroAnno, False)
             Else
                 ' ckSaldiZeroAnno is only disabled here; its checked state is kept.
@@ -213,7 +213,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub ckRiapriRB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckRiapriRB.CheckedChanged
         Try
-            If CType(ckRiapriRB, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If ckRiapriRB.Checked = True Then
                 GctlSetVisEnab(optRBCliente, False)
                 GctlSetVisEnab(optRBMastro, False)
             Else
@@ -229,7 +229,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub ckChiusura_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckChiusura.CheckedChanged
         Try
-            If CType(ckChiusura, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If ckChiusura.Checked = True Then
                 GctlSetVisEnab(edDtChiu, False)
             Else
                 edDtChiu.Enabled = False
@@ -258,7 +258,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub ckMemBil_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckMemBil.CheckedChanged
         Try
-            If CType(ckMemBil, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If ckMemBil.Checked = True Then
                 GctlSetVisEnab(edCodBil, False)
                 GctlSetVisEnab(edDesBil, False)
             Else
@@ -275,7 +275,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub ckArrotonda_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckArrotonda.CheckedChanged
         Try
-            If CType(ckArrotonda, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If ckArrotonda.Checked = True Then
                 GctlSetVisEnab(edContrSp, False)
                 GctlSetVisEnab(edContrCe, False)
                 GctlSetVisEnab(edContrCo, False)
@@ -294,7 +294,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub optEsAltro_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optEsAltro.CheckedChanged
         Try
-            If CType(optEsAltro, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If optEsAltro.Checked = True Then
                 ' edEsAltro is used only with optEsAltro. Leaving the option disables it and sets
                 ' it to "0".
                 GctlSetVisEnab(edEsAltro, False)
@@ -309,7 +309,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub optConfAltro_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optConfAltro.CheckedChanged
         Try
-            If CType(optConfAltro, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If optConfAltro.Checked = True Then
                 ' edConfAltro is used only with optConfAltro. Leaving the option disables it and
                 ' sets it to "0".
                 GctlSetVisEnab(edConfAltro, False)
@@ -324,7 +324,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub optSelDitta_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optSelDitta.CheckedChanged
         Try
-            If CType(optSelDitta, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If optSelDitta.Checked = True Then
                 ' cmdSeleziona is usable only while optSelDitta is chosen.
                 GctlSetVisEnab(cmdSeleziona, False)
             Else
@@ -337,7 +337,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub optRBMastro_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optRBMastro.CheckedChanged
         Try
-            If CType(optRBMastro, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If optRBMastro.Checked = True Then
                 GctlSetVisEnab(edRBMastro, False)
             Else
                 edRBMastro.Enabled = False
@@ -353,7 +353,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub optRgTutte_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optRgTutte.CheckedChanged
         Try
-            If CType(optRgTutte, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If optRgTutte.Checked = True Then
                 GctlSetVisEnab(tabDue, False)
                 ' PageEnabled is the tab page's own switch, separate from Enabled, so it is set
                 ' here besides the GctlSetVisEnab call.
@@ -391,7 +391,7 @@ Partial Public Class FRMCGBILC
 
     Public Overridable Sub optDataCustom_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optDataCustom.CheckedChanged
         Try
-            If CType(optDataCustom, DevExpress.XtraEditors.CheckEdit).Checked = True Then
+            If optDataCustom.Checked = True Then
                 GctlSetVisEnab(edDataCustom, False)
             Else
                 edDataCustom.Enabled = False

@@ -280,7 +280,7 @@ Partial Class FRMCGBILC_F
 
         ' The closing InitControlsBeginEndInit call is outside the Try, so it runs even when setup
         ' fails partway.
-        Call InitControlsBeginEndInit(CType(Me, System.Windows.Forms.Control), False)
+        Call InitControlsBeginEndInit(Me, False)
 
         Try
             ' Image loading has its own silent Catch, so a missing glyph file does not stop the
@@ -331,7 +331,7 @@ Partial Class FRMCGBILC_F
         Catch ex As Exception
             Dim strError As String = GestError(ex, Me, , oApp.InfoError, oApp.ErrorLogFile, True)
         End Try
-        Call InitControlsBeginEndInit(CType(Me, System.Windows.Forms.Control), True)
+        Call InitControlsBeginEndInit(Me, True)
     End Sub
     Public Overridable Sub FRMCGBILC_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
