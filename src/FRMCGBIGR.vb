@@ -105,8 +105,6 @@ Partial Public Class FRMCGBIGR
         Dim pUtil As New CLEGROUPBY
 
         Dim dbRow As DataRow
-        Dim ExcError As Exception
-        Dim strStrutturaCodContoBigr As String
         Dim strNomeCampoMeseCorrente As String = ""
 
         Dim intindiceArBigr As Integer
@@ -150,13 +148,12 @@ Partial Public Class FRMCGBIGR
                 ' Rows of type "Y" get no code built and keep whatever xxCodice they already had.
                 If dsBigr.Tables("TSALDIC").Rows(i)("SA_TIPO").ToString() <> "Y" Then
 
-                    strStrutturaCodContoBigr = oCleBilc.strStrutturaCodiciConto
                     ' Each structure fixes the zero-pad width of every level, and levels that are
                     ' zero are left out together with their dot. For structure "A", group 3, class
                     ' 1, mastro 12 and account 45 give "03.01.12.00045". "B" has no class level,
                     ' so group 3, mastro 12 and account 45 give "03.012.000045". PadLeft never
                     ' truncates, so a value wider than its width is written in full.
-                    Select Case strStrutturaCodContoBigr
+                    Select Case oCleBilc.strStrutturaCodiciConto
                         Case "A"
                             If NTSCInt(dsBigr.Tables("TSALDIC").Rows(i)("SA_GRUPPO")) <> 0 Then
                                 strSottoStringa = dsBigr.Tables("TSALDIC").Rows(i)("SA_GRUPPO").ToString.PadLeft(2, "0")
@@ -391,8 +388,7 @@ Partial Public Class FRMCGBIGR
 
         Catch excErr As Exception
 
-            ExcError = excErr
-            strErrore = GestError(ExcError, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+            strErrore = GestError(excErr, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
 
         End Try
 
@@ -551,7 +547,6 @@ Partial Public Class FRMCGBIGR
         Dim datinistampa As String = ""
         Dim datfinstampa As String = ""
 
-        Dim ErrorExec As Exception
         Dim strErrore As String
 
         Dim strmese As String
@@ -629,8 +624,7 @@ Partial Public Class FRMCGBIGR
             oMenu.RunChild("BSCGPART", "CLSCGPART", "", Me.DittaCorrente, "", "", Nothing, vtcpl, Not bNoModal, True)
 
         Catch ErrExec As Exception
-            ErrorExec = ErrExec
-            strErrore = GestError(ErrorExec, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+            strErrore = GestError(ErrExec, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
 
         End Try
     End Sub

@@ -65,7 +65,6 @@ Partial Public Class FRMCGBILC
     Public Function Init(ByRef Menu As CLE__MENU, ByRef Param As CLE__CLDP, Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT = Nothing) As Boolean
         Dim oEntityPointer As Object
         Dim ErrMsg As String
-        Dim sLibreria As Object
 
         oMenu = Menu
         oApp = oMenu.App
@@ -96,12 +95,11 @@ Partial Public Class FRMCGBILC
             Return False  'Exit Function
         End If
         oCleBilc = oEntityPointer
-        sLibreria = "BNCGBILC"
 
 
         ' The server and port used here are the ones passed to oCleBilc.Init below, so this call
         ' must stay before it.
-        Me.bRemoting = Menu.Remoting(sLibreria, strRemoteServer, strRemotePort)
+        Me.bRemoting = Menu.Remoting("BNCGBILC", strRemoteServer, strRemotePort)
         ' The handler is attached before oCleBilc.Init, so any RemoteEvent raised during Init
         ' already reaches GestisciEventiEntity.
         AddHandler oCleBilc.RemoteEvent, AddressOf GestisciEventiEntity

@@ -92,7 +92,6 @@ Partial Class FRMCGBILC_F
         Dim strModule As String
         Dim oNTSEntity As Object
         Dim EntityName As String
-        Dim blnError As Boolean
         Dim strTmp As String
 
         oMenu = Menu
@@ -125,8 +124,7 @@ Partial Class FRMCGBILC_F
         oNTSEntity = Nothing
         ' NTSIstanziaDll reports failure by returning False, with the error text in strTmp. In
         ' that case no entity exists and the form must not go on.
-        blnError = Not NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, EntityName, strModule, oNTSEntity, strTmp)
-        If blnError Then
+        If Not NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, EntityName, strModule, oNTSEntity, strTmp) Then
             oApp.MsgBoxErr(oApp.Tr(Me, 127936216928615572, "ERRORE in fase di creazione Entity:" & vbCrLf) & strTmp)
             Init = False
             Exit Function
@@ -448,7 +446,6 @@ Partial Class FRMCGBILC_F
 
         Dim strError As String
         Dim nRetCode As Integer = 0
-        Dim strCodiceVCE As String = ""
         Dim strClause As String = ""
         Dim strDataStampa As String = ""
         Dim nEscomp As Integer = 0
@@ -605,9 +602,8 @@ Partial Class FRMCGBILC_F
                             strWhere = strWhere & " And Not({TSALDIC.SA_TIPO} In ['F'])"
                         End If
 
-                        strCodiceVCE = "Reports2"
                         Dim Formule As Object
-                        Formule = oMenu.ReportPEInit(DittaCorrente, Me, "BSCGBILC", strCodiceVCE, " ", 0, nDestin, FileReportBil, False, "Bilancio contabile", False)
+                        Formule = oMenu.ReportPEInit(DittaCorrente, Me, "BSCGBILC", "Reports2", " ", 0, nDestin, FileReportBil, False, "Bilancio contabile", False)
                         If Formule Is Nothing Then Exit Sub
                         For I As Integer = 1 To UBound(Formule, 2)
                             nRetCode = oMenu.PESetFormula(NTSCInt(Formule.GetValue(0, I)), "SOLO_SOTTOCONTI", IIf(CInt(cbStSezCont.SelectedValue.ToString) = 1, "'S'", "'N'").ToString)
