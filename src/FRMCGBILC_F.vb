@@ -638,7 +638,7 @@ Partial Class FRMCGBILC_F
                         strWhere = strWhere & " And {TSALDIC.SA_SALDO} <> 0"
 
                         ' Code "1" sorts by account code, any other value by description. The sort
-                        ' is applied as sort field 0 at 1363.
+                        ' is applied as sort field 0.
                         If cbStCliFor.SelectedValue.ToString = "1" Then
                             strClause = "{TSALDIC.SA_CONTO}"
                         Else
